@@ -180,7 +180,7 @@ Public Class clsMicroscopeOpt
         ' until Initialize3 runs again.
         curIntrf = Nothing
     End Sub
-    Private Sub curIntrf_UserFeedback(ByRef stat As String, ByRef prg As Single)
+    Private Sub curIntrf_UserFeedback(ByRef stat As String, ByRef prg As Single) Handles curIntrf.UserFeedback
         'This occurs when user feedback from hardware control or lower level
         'dll occurs
         UpdateUserFeedback(stat, prg)

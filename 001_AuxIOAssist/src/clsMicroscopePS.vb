@@ -7,4 +7,17 @@ Public Class clsMicroscopePS
     'that provide access to instrument information here.
     Public Intrf As clsIF
     Public ValidateOption As Short
+    Const ShutterRelay As Short = 2  'the board relay that drives the TTL shutter
+
+    Public Property OpenShutter() As Boolean
+        Get
+            Return mvarOpenShutter
+        End Get
+        Set(ByVal value As Boolean)
+            If Intrf Is Nothing Then Exit Property
+            Intrf.SetRelay(ShutterRelay, value)
+            mvarOpenShutter = value
+        End Set
+    End Property
+    Private mvarOpenShutter As Boolean
 End Class
