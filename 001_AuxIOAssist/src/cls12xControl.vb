@@ -5,7 +5,7 @@ Public Class cls12xControl
   Const ErrModId As String = "cls12xControl: "
 
   Public Intrf As clsIF
-  Const TempContPowerRelay As Short = 0, TEChillerRelay As Short = 1  'board relays that switch them
+  Const TempContPowerRelay As Short = 1, TEChillerRelay As Short = 2  'board relays that switch them
 
 #Region "Parameters used in External Interface"
   Public Property tEChiller() As Boolean

@@ -7,7 +7,7 @@ Public Class clsMicroscopePS
     'that provide access to instrument information here.
     Public Intrf As clsIF
     Public ValidateOption As Short
-    Const ShutterRelay As Short = 2  'the board relay that drives the TTL shutter
+    Const ShutterRelay As Short = 3  'the board relay that drives the TTL shutter
 
     Public Property OpenShutter() As Boolean
         Get

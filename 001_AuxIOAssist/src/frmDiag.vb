@@ -124,6 +124,10 @@ Friend Class frmDiag
         BeginInvoke(rdel)
     End Sub
 
+    Private Sub frmDiag_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        RemoveHandler DeviceObj.myRs232.DataReceived, AddressOf datareceivedHandler
+    End Sub
+
     Private Sub chkContinousRead_CheckedChanged(sender As Object, e As EventArgs) Handles chkContinousRead.CheckedChanged
         tmr.Enabled = Me.chkContinousRead.Checked
     End Sub
