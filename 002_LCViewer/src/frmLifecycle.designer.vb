@@ -339,7 +339,7 @@ Partial Class frmLifecycle
         '
         'PlotEnabDataGridViewCheckBoxColumn
         '
-        Me.PlotEnabDataGridViewCheckBoxColumn.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.ColumnHeader
+        Me.PlotEnabDataGridViewCheckBoxColumn.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
         Me.PlotEnabDataGridViewCheckBoxColumn.DataPropertyName = "PlotEnab"
         Me.PlotEnabDataGridViewCheckBoxColumn.HeaderText = "Plot"
         Me.PlotEnabDataGridViewCheckBoxColumn.Name = "PlotEnabDataGridViewCheckBoxColumn"
@@ -347,7 +347,7 @@ Partial Class frmLifecycle
         '
         'PlotPercentDataGridViewCheckBoxColumn
         '
-        Me.PlotPercentDataGridViewCheckBoxColumn.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.ColumnHeader
+        Me.PlotPercentDataGridViewCheckBoxColumn.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
         Me.PlotPercentDataGridViewCheckBoxColumn.DataPropertyName = "PlotPercent"
         Me.PlotPercentDataGridViewCheckBoxColumn.HeaderText = "Plot %"
         Me.PlotPercentDataGridViewCheckBoxColumn.Name = "PlotPercentDataGridViewCheckBoxColumn"

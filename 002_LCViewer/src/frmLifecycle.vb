@@ -7,7 +7,7 @@ Friend Class frmLifecycle
     Inherits System.Windows.Forms.Form
 
 
-    Public Const Manufacturer As String = "Example Instruments Ltd"
+    Public Const Manufacturer As String = "Northwind Instruments Co"
     ''' <summary>
     ''' The database is looked for under the all-users application data folder, not beside the
     ''' executable.
