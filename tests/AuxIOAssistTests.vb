@@ -27,7 +27,7 @@ Public Class AuxIOAssistTests
   End Sub
 
   <TearDown> Public Sub CloseForms()
-    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList() : f.Close() : Next
+    For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList() : f.Close() : Next
   End Sub
 
   Private Shared Function Connect(progId As String, port As String, Optional l As Listener = Nothing) As Object
@@ -71,7 +71,7 @@ Public Class AuxIOAssistTests
   <Test> Public Sub A3_UserMenuReadsTheSensorsAndSwitchesTheChiller()
     Dim opt = Connect("AuxIOAssist.cls12xControlOpt", "COM3")
     opt.ShowUserMenu()
-    Dim f = Application.OpenForms.OfType(Of frm12xControl).Single()
+    Dim f = System.Windows.Forms.Application.OpenForms.OfType(Of frm12xControl).Single()
     f.cmdReadSensors.PerformClick()
     Assert.AreEqual(Color.Green, f.shpPresent.ForeColor)
     Assert.AreEqual("35", f.lblAmbient.Text)      ' 1.25 V * 130 / 2.5 V - 30
@@ -91,7 +91,7 @@ Public Class AuxIOAssistTests
     Dim intrf As clsIF = opt.Hardware.Intrf
     intrf.SetRelay(1, True)
     opt.ShowDiagnostics()
-    Dim d = Application.OpenForms.OfType(Of frmDiag).Single()
+    Dim d = System.Windows.Forms.Application.OpenForms.OfType(Of frmDiag).Single()
     Assert.IsTrue(d.optRelay(3).Checked)          ' relay 1 read as ON at load
     Assert.IsTrue(d.optRelay(4).Checked)
     d.cmbADC.SelectedIndex = 2 : d.cmbADCMode.SelectedIndex = 2 : d.txtAVG.Text = "3"
@@ -122,7 +122,7 @@ Public Class AuxIOAssistTests
     Assert.That(l.Messages, Has.Some.StartsWith("Communication ok"))
     Assert.AreEqual(0, opt.Status)
     opt.ShowUserMenu()
-    Dim f = Application.OpenForms.OfType(Of frmMicroscope).Single()
+    Dim f = System.Windows.Forms.Application.OpenForms.OfType(Of frmMicroscope).Single()
     Assert.IsTrue(f.cmdOpen.Enabled)
     f.cmdOpen.PerformClick()
     Assert.AreEqual(1, Board("COM5").GetRelay(3))
@@ -142,7 +142,7 @@ Public Class AuxIOAssistTests
     opt.Terminate() : scope.Terminate()
     Assert.AreEqual(0, intrf.GetRelay(1))
     Assert.IsNull(opt.Hardware)
-    Assert.AreEqual(0, Application.OpenForms.Count)
+    Assert.AreEqual(0, System.Windows.Forms.Application.OpenForms.Count)
   End Sub
 
   <Test> Public Sub BoardReadingsAndTheirScalings()

@@ -95,9 +95,9 @@ Public Class cls12xPulsed
         End Set
     End Property
 
-    Default Public Property ReadOn(ByVal chanidx As Short) As Boolean
+    Default Public Property HeadSelect(ByVal chanidx As Short) As Boolean
         Get
-            ReadOn = mvarReadOn(chanidx)
+            HeadSelect = mvarReadOn(chanidx)
         End Get
         Set(ByVal Value As Boolean)
             mvarReadOn(chanidx) = Value
@@ -268,7 +268,7 @@ Public Class cls12xPulsed
                         objSystemGhost(curslot).ShieldBiasMode = ReadMode(0) '**** CHANGED TO GET FROM READMODE MEMBER from Params class..
 
                         objSystemGhost(curslot).ClampVoltage = 2.0# '**
-                        ' Me(n) is the default ReadOn property; the bias is applied only when the
+                        ' Me(n) is the default HeadSelect property; the bias is applied only when the
                         ' head is both enabled here and selected in hdSelect, scaled by
                         ' BiasPercent, so 80 percent of 0.5 gives 0.4.
                         If Me(CShort(2 * curslot)) And oneOn(0) Then

@@ -20,7 +20,7 @@ Public Class clsSystemGhost
     ''' Default property, so an instance can be indexed directly, e.g. obj(1) reads channel 1's aux
     ''' bias.
     ''' </summary>
-    Default Public Property AuxBiasCurrent(ByVal channum As Integer) As Single
+    Default Public Property AuxBias(ByVal channum As Integer) As Single
         Get
             Return _AuxBias(channum)
         End Get

@@ -30,7 +30,7 @@ Partial Public Class uc12xConstant
 
   Private Sub chkReadStress_checkedchanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
     Dim Index As Short = Array.IndexOf(chkReadStress, eventSender)
-    Me.OwnerTest.ReadOn(Index) = chkReadStress(Index).Checked
+    Me.OwnerTest.StressBiasON(Index) = chkReadStress(Index).Checked
   End Sub
   Private Sub chkWriteStress_checkedchanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
     Dim Index As Short = Array.IndexOf(chkWriteStress, eventSender)
@@ -121,7 +121,7 @@ Partial Public Class uc12xConstant
         ' except the source is visited once.
         Index = (Savech + CH) Mod 12 'wrap-around
         .WriteOn(Index) = .WriteOn(Savech)
-        .ReadOn(Index) = .ReadOn(Savech)
+        .StressBiasON(Index) = .StressBiasON(Savech)
         .AuxOn(Index) = .AuxOn(Savech)
         .AuxUnit(Index) = .AuxUnit(Savech)
         .StressBiasUnit(Index) = .StressBiasUnit(Savech)
@@ -133,7 +133,7 @@ Partial Public Class uc12xConstant
       ' OwnerTest. Text boxes are not written back, because only Leave saves them.
       For CH = 0 To 11
         chkWriteStress(CH).Checked = .WriteOn(CH)
-        chkReadStress(CH).Checked = .ReadOn(CH)
+        chkReadStress(CH).Checked = .StressBiasON(CH)
         chkAuxStress(CH).Checked = .AuxOn(CH)
         cmbAuxUnits(CH).SelectedIndex = .AuxUnit(CH)
         cmbBiasUnits(CH).SelectedIndex = .StressBiasUnit(CH)
@@ -294,7 +294,7 @@ Partial Public Class uc12xConstant
 
       For CH = 0 To 11
         Me.chkWriteStress(CH).Checked = Me.OwnerTest.WriteOn(CH)
-        Me.chkReadStress(CH).Checked = Me.OwnerTest.ReadOn(CH)
+        Me.chkReadStress(CH).Checked = Me.OwnerTest.StressBiasON(CH)
         Me.chkAuxStress(CH).Checked = Me.OwnerTest.AuxOn(CH)
         Me.cmbAuxUnits(CH).SelectedIndex = Me.OwnerTest.AuxUnit(CH)
         Me.cmbBiasUnits(CH).SelectedIndex = Me.OwnerTest.StressBiasUnit(CH)

@@ -247,7 +247,7 @@ Partial Public Class ucLifecycle
 
 #Region "Control Specifics"
 
-    Public Property currentwaittimeS() As Single Implements Quasi97.iQSTUserControl.currentwaittimeS
+    Public Property currentwaittimeS() As Single
         Get
             currentwaittimeS = mvarCurrentWaitTime
         End Get

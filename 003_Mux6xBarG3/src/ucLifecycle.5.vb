@@ -138,7 +138,7 @@ Partial Public Class ucLifecycle
         End Sub
     End Class
 
-    Public Sub PickResult(rsidx As Short)
+    Public Sub PickResult(rsidx As Short) Implements Quasi97.iQSTUserControl.PickResult
         DisplayResults(New Integer() {rsidx})
     End Sub
 

@@ -86,7 +86,6 @@ Partial Public Class ucLifecycle
 
 #End Region
 
-    Public Property OwnerTestKey As String = ""
     Protected grfDataRefreshed As Boolean = False
     ''' <summary>
     ''' These delegates are built once, when the instance is created. Every use then passes the same
