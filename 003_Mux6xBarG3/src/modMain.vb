@@ -86,6 +86,22 @@ Module modMain
             Return False
         End If
     End Function
+    ''' <summary>
+    ''' The host's call once it has loaded the plug-in: it hands in itself and its hardware.
+    ''' </summary>
+    Public Sub Start(host As Quasi97.Application, tempController As Q97Shared.iTempController, tempOption As clsHardwareOption)
+        qst = host
+        ExTemperature = tempController
+        TempHOption = tempOption
+        Dim power As Integer = qst.Mux6x.GetRegBits(REGS.INT6xSTATUS, REGBITS.int6xSTATUS_POWER)
+        For b As Integer = 0 To 5
+            BoardPresent(b) = ((power >> b) And 1) = 1
+        Next
+        VividColors = {Color.Blue, Color.FromArgb(0, 136, 0), Color.FromArgb(204, 0, 0), Color.FromArgb(238, 136, 0),
+                       Color.FromArgb(0, 136, 136), Color.FromArgb(204, 0, 136), Color.FromArgb(15, 255, 0), Color.Black}
+        GetAppDataPath()
+        ResetSystemParameters(True)
+    End Sub
     Public Sub GetAppDataPath()
         AppDataPath = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Northwind Instruments Co\Quasi97"
     End Sub

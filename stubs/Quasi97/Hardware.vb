@@ -112,6 +112,19 @@ Namespace Quasi97
             Registers.TryGetValue(reg, v)
             Registers(reg) = (v And Not mask) Or (value And mask)
         End Sub
+
+        ''' <summary>Status register &amp;H59 is computed: its power field has one bit per fitted board.</summary>
+        Public Function GetRegBits(reg As Integer, mask As Integer) As Integer
+            Dim v As Integer = 0
+            Registers.TryGetValue(reg, v)
+            If reg = &H59 Then
+                v = 0
+                For b As Integer = 0 To 5
+                    If Boards(b).Present Then v = v Or (1 << b)
+                Next
+            End If
+            Return v And mask
+        End Function
     End Class
 
     ''' <summary>The preamp settings of the selected board.</summary>
