@@ -34,42 +34,22 @@ Public Class Mux6xBarG3RulesTests
     End Sub
 
     <Test>
-    Public Sub Validate_AcceptsAWholeStepInsideTheInclusiveRange()
+    Public Sub Validate_AcceptsWholeStepsInsideTheInclusiveRangeOnly()
         Assert.That(modMain.Validate(10, 0, 10, 2), [Is].True)
-    End Sub
-
-    <Test>
-    Public Sub Validate_RejectsAValueOutsideTheRange()
         Assert.That(modMain.Validate(-1, 0, 10), [Is].False)
-    End Sub
-
-    <Test>
-    Public Sub Validate_RejectsAValueOffTheResolutionStep()
         Assert.That(modMain.Validate(3, 0, 10, 2), [Is].False)
-    End Sub
-
-    <Test>
-    Public Sub Validate_ThrowsOnNonNumericData()
         Assert.Throws(Of InvalidCastException)(Sub() modMain.Validate("ten", 0, 10))
     End Sub
 
     <Test>
-    Public Sub ParseNext_SplitsAtTheWholeDelimiterAndKeepsTheRest()
+    Public Sub ParseNext_SplitsAtTheWholeDelimiterOrTakesTheLine()
         Dim line As String = "ab, cd, ef"
         Assert.That(modMain.ParseNext(line, ", "), [Is].EqualTo("ab"))
         Assert.That(line, [Is].EqualTo("cd, ef"))
-    End Sub
-
-    <Test>
-    Public Sub ParseNext_ReturnsTheWholeLineWithoutDelimiter()
-        Dim line As String = "abc"
+        line = "abc"
         Assert.That(modMain.ParseNext(line, ";"), [Is].EqualTo("abc"))
         Assert.That(line, [Is].Empty)
-    End Sub
-
-    <Test>
-    Public Sub ParseNext_EmptyDelimiterMeansSpace()
-        Dim line As String = "a b"
+        line = "a b"
         Assert.That(modMain.ParseNext(line, ""), [Is].EqualTo("a"))
         Assert.That(line, [Is].EqualTo("b"))
     End Sub
@@ -79,48 +59,29 @@ Public Class Mux6xBarG3RulesTests
         Dim line As String = "a;;b"
         Assert.That(modMain.Parse(line, ";;"), [Is].EqualTo("a"))
         Assert.That(line, [Is].EqualTo(";b"))
-    End Sub
-
-    <Test>
-    Public Sub Parse_DiscardsTextWithoutDelimiter()
-        Dim line As String = "c"
+        line = "c"
         Assert.That(modMain.Parse(line), [Is].Empty)
         Assert.That(line, [Is].Empty)
     End Sub
 
     <Test>
-    Public Sub WholeDiv_RoundsAPositiveRemainderUp()
+    Public Sub WholeDiv_RoundsARemainderUp()
         Assert.That(modMain.WholeDiv(7, 2), [Is].EqualTo(4))
-    End Sub
-
-    <Test>
-    Public Sub WholeDiv_KeepsAnExactQuotient()
         Assert.That(modMain.WholeDiv(6, 2), [Is].EqualTo(3))
-    End Sub
-
-    <Test>
-    Public Sub WholeDiv_ThrowsOnZeroDivisor()
         Assert.Throws(Of DivideByZeroException)(Sub() modMain.WholeDiv(6, 0))
     End Sub
 
     <Test>
-    Public Sub StripCharFromString_RemovesEveryOccurrence()
+    Public Sub StripCharFromString_RemovesEveryOccurrenceOfTheFirstCharacter()
         Dim s As String = "a,b,,c"
         modMain.StripCharFromString(s, ",")
         Assert.That(s, [Is].EqualTo("abc"))
-    End Sub
-
-    <Test>
-    Public Sub StripCharFromString_UsesOnlyTheFirstCharacterAndCutsTheCallersToo()
-        Dim s As String = "a,;b", strip As String = ",;"
+        Dim strip As String = ",;"
+        s = "a,;b"
         modMain.StripCharFromString(s, strip)
         Assert.That(s, [Is].EqualTo("a;b"))
         Assert.That(strip, [Is].EqualTo(","))
-    End Sub
-
-    <Test>
-    Public Sub StripCharFromString_EmptyCharacterLeavesTheText()
-        Dim s As String = "a,b"
+        s = "a,b"
         modMain.StripCharFromString(s, "")
         Assert.That(s, [Is].EqualTo("a,b"))
     End Sub
@@ -129,10 +90,6 @@ Public Class Mux6xBarG3RulesTests
     Public Sub TestFail_OnlyAStrictlyGreaterValueFails()
         Assert.That(modMain.TestFail(2, 1), [Is].True)
         Assert.That(modMain.TestFail(1, 1), [Is].False)
-    End Sub
-
-    <Test>
-    Public Sub TestFail_NaNNeverFails()
         Assert.That(modMain.TestFail(Double.NaN, 1) Or modMain.TestFail(1, Double.NaN), [Is].False)
     End Sub
 
@@ -153,7 +110,10 @@ Public Class Mux6xBarG3RulesTests
     End Sub
 
     <Test>
-    Public Sub GenerateHeadOrder_NeedsTheHost()
+    Public Sub GenerateHeadOrder_ListsTheFirstHeadOfEachDisplayOrderAscending()
+        Dim order = WithHost(Function() modMain.GenerateHeadOrder(HeadTable(2, 0, 2, 5)))
+        Assert.That(order.Select(Function(p) p.Key & ":" & p.Value), [Is].EqualTo({"1:0", "0:2", "3:5"}))
+        Assert.That(WithHost(Function() modMain.GenerateHeadOrder(HeadTable())), [Is].Empty)
         Dim saved = modMain.qst
         modMain.qst = Nothing
         Try
@@ -161,17 +121,6 @@ Public Class Mux6xBarG3RulesTests
         Finally
             modMain.qst = saved
         End Try
-    End Sub
-
-    <Test>
-    Public Sub GenerateHeadOrder_ListsTheFirstHeadOfEachDisplayOrderAscending()
-        Dim order = WithHost(Function() modMain.GenerateHeadOrder(HeadTable(2, 0, 2, 5)))
-        Assert.That(order.Select(Function(p) p.Key & ":" & p.Value), [Is].EqualTo({"1:0", "0:2", "3:5"}))
-    End Sub
-
-    <Test>
-    Public Sub GenerateHeadOrder_GivesAnEmptyListForNoHeads()
-        Assert.That(WithHost(Function() modMain.GenerateHeadOrder(HeadTable())), [Is].Empty)
     End Sub
 
     ''' <summary>A head table whose display-order column (3) holds the given orders.</summary>
@@ -245,16 +194,12 @@ Public Class Mux6xBarG3RulesTests
     End Sub
 
     <Test>
-    Public Sub Next_SkipsDisabledSiblingsAndMovesTheIndex()
+    Public Sub Next_SkipsDisabledSiblingsAndEndsAtTheLast()
         Dim t = Tree()
         Dim idx As Short = At(t, "~2")
         Assert.That(clsLifeCycle.NodeArE.xdbNext(t, idx), [Is].EqualTo(At(t, "~4")))
         Assert.That(idx, [Is].EqualTo(At(t, "~3")))
-    End Sub
-
-    <Test>
-    Public Sub Next_EndsAtTheLastSibling()
-        Dim t = Tree()
+        t = Tree()
         Assert.That(clsLifeCycle.NodeArE.xdbNext(t, At(t, "~4")), [Is].EqualTo(-1))
     End Sub
 
@@ -271,11 +216,7 @@ Public Class Mux6xBarG3RulesTests
         Assert.That(lc.NextKey, [Is].EqualTo("~1"))
         lc.NodeAr.AddRange({Node("~7", "", 0, True), Node("~12", "~7", 0, True)})
         Assert.That(lc.NextKey, [Is].EqualTo("~13"))
-    End Sub
-
-    <Test>
-    Public Sub NextKey_ThrowsOnAKeyOfAnotherForm()
-        Dim lc As New clsLifeCycle
+        lc = New clsLifeCycle
         lc.NodeAr.Add(Node("~x", "", 0, True))
         Assert.Throws(Of FormatException)(Sub() lc.NextKey())
     End Sub

@@ -397,8 +397,8 @@ Public Class cls12xPulsed
 
                         qst.Barx2G3Parameters.SetRegBits(72, 3, 0)
 
-                        AllResults(i * 2).AddResult2(mynV.Dur, Cycles * (OnTime + OffTime), 1, False)
-                        AllResults(1 + i * 2).AddResult2(mynV.Dur, Cycles * (OnTime + OffTime), 1, False)
+                        AllResults(i * 2).AddResult2(mynV.Dur, Cycles * (OnTime + OffTime) / 1000000.0#, 1, False)
+                        AllResults(1 + i * 2).AddResult2(mynV.Dur, Cycles * (OnTime + OffTime) / 1000000.0#, 1, False)
 
                     End If
                 Next i

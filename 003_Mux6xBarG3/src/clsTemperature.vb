@@ -107,7 +107,8 @@ Public Class clsTemperature
             'Option 1 register for a notification from temperature controller
             Dim cansettlenotifierevents As Boolean
             Try
-                ' If the notifier cannot be registered, the wait loop polls IsSettled instead.
+                ' The wait loop also polls IsSettled: the temperature option may pass on only
+                ' Message and Progress, never "Settled".
                 TempEvents = New clsMessageExchange
                 TempHOption.GetHandle.AddNotifier(TempEvents)
 
@@ -138,8 +139,7 @@ Public Class clsTemperature
             Do
                 Application.DoEvents()
                 'Option 2 Poll if it has not been completed yet
-                If cansettlenotifierevents = False Then _
-                    TemperatureSettled = TemperatureSettled Or _
+                TemperatureSettled = TemperatureSettled Or _
                         ExTemperature.IsSettled
             Loop Until (TemperatureSettled = True) Or qst.QuasiParameters.AbortTest Or Math.Abs(DateDiff(DateInterval.Second, tstart, Now)) > tempsettimeout
             If TempToSet < ExTemperature.MinimumTemperature Then

@@ -275,8 +275,8 @@ Partial Public Class uc12xConstant
       Me.txtClampingVoltage.Text = Me.OwnerTest.ClampingV
       ' These assignments fire the mode handlers while Activate is still Nothing, so they do not
       ' touch OwnerTest.
-      cmbAuxMode.SelectedValue = Me.OwnerTest.AuxMode(0)
-      cmbBiasMode.SelectedValue = Me.OwnerTest.ReadMode(0)
+      cmbAuxMode.SelectedValue = CInt(Me.OwnerTest.AuxMode(0))
+      cmbBiasMode.SelectedValue = CInt(Me.OwnerTest.ReadMode(0))
 
       txtReadBiasMin.Text = Me.OwnerTest.ReadBiasMin(0)
       txtReadBiasMax.Text = Me.OwnerTest.ReadBiasMax(0)

@@ -494,7 +494,7 @@ Public Class ucPretest
         If Me.grdPreStressFailOns.CurrentCell Is Nothing Then Exit Sub
 
         If TypeOf e.Control Is dgvEditControl Then
-            Dim res As String() = FillResultItems(Me.OwnerTest.TestsAr(Me.grdPreStressFailOns.CurrentRow.Index).pTestkey)
+            Dim res As String() = FillResultItems(Me.OwnerTest.FailOns(Me.grdPreStressFailOns.CurrentRow.Index).pTestkey)
             Dim cb As ComboBox = DirectCast(DirectCast(e.Control, dgvEditControl), ComboBox)
             cb.Items.Clear()
             cb.Items.AddRange(res)

@@ -1,0 +1,129 @@
+' Stand-in for the host program's start and main window: loads 003 (Mux6xBarG3.dll) and 001 (AuxIOAssist.exe)
+' from beside it, hands 003 the host and its hardware options, registers 003's tests and shows their controls.
+Imports System.Reflection
+Imports Mono.Data.Sqlite
+
+Namespace Quasi97
+    ''' <summary>The host's window: the list of tests, the chosen test's control, Run / Abort, the status and the hardware options.</summary>
+    Public Class frmHost
+        Inherits Form
+
+        ''' <summary>The data folder, AppDataPath of the plug-ins.</summary>
+        Public Shared ReadOnly DataFolder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "Northwind Instruments Co", "Quasi97")
+        ''' <summary>The tests the host registers, each with its control (Sim12x has none).</summary>
+        Private Shared ReadOnly TestClasses As String(,) = {{"Sim12x", ""}, {"cls12xConstant", "uc12xConstant"}, {"cls12xPulsed", "ucPulsedBias"},
+            {"clsPreTest", "ucPretest"}, {"clsTemperature", "ucTemperature"}, {"clsLifeCycle", "ucLifecycle"}}
+
+        Public ReadOnly Host As New Application
+        ''' <summary>The temperature hardware option (AuxIOAssist.cls12xControlOpt) and the microscope option.</summary>
+        Public ReadOnly TempOption As clsHardwareOption
+        Public ReadOnly Microscope As Object
+        Public WithEvents lstTests As New ListBox With {.Dock = DockStyle.Left, .Width = 170}
+        Public ReadOnly pnlTest As New Panel With {.Dock = DockStyle.Fill, .AutoScroll = True}
+        Public ReadOnly lblStatus As New Label With {.Dock = DockStyle.Bottom, .Height = 22, .BorderStyle = BorderStyle.Fixed3D}
+        Public WithEvents cmdRun As New Button With {.Text = "Run"}
+        Public WithEvents cmdAbort As New Button With {.Text = "Abort"}
+        Public WithEvents cmd12x As New Button With {.Text = "12x Control", .AutoSize = True}
+        Public WithEvents cmdDiag As New Button With {.Text = "IO Diagnostics", .AutoSize = True}
+        Public WithEvents cmdMicroscope As New Button With {.Text = "Microscope", .AutoSize = True}
+        Private WithEvents tmrStatus As New Timer With {.Interval = 200, .Enabled = True}
+        Private ReadOnly plugin As Assembly
+        Private ReadOnly controlNames As New Dictionary(Of String, String)
+        ''' <summary>The control shown for the chosen test, or Nothing.</summary>
+        Public ShownControl As iQSTUserControl
+
+        ''' <param name="settingsDb">the settings database, made from 003's schema when absent</param>
+        ''' <param name="port12x">board port of the 12x control option; portMicroscope that of the microscope option</param>
+        Public Sub New(settingsDb As String, port12x As String, portMicroscope As String)
+            Dim dir As String = IO.Path.GetDirectoryName(GetType(frmHost).Assembly.Location)
+            IO.Directory.CreateDirectory(DataFolder)
+            If Not IO.File.Exists(settingsDb) Then
+                Using db As New SqliteConnection("Data Source=" & settingsDb)
+                    db.Open()
+                    Call New SqliteCommand(IO.File.ReadAllText(IO.Path.Combine(dir, "SettingsSchema.sql")), db).ExecuteNonQuery()
+                End Using
+            End If
+            plugin = Assembly.LoadFrom(IO.Path.Combine(dir, "Mux6xBarG3.dll"))
+            Dim options As Assembly = Assembly.LoadFrom(IO.Path.Combine(dir, "AuxIOAssist.exe"))
+            Dim opt As Object = options.CreateInstance("AuxIOAssist.cls12xControlOpt")
+            opt.AddNotifier(Host.QstStatus)
+            opt.Initialize3(port12x, Host)
+            TempOption = New clsHardwareOption(opt)
+            Dim temperature As New Q97Shared.clsTempController(Function() opt.Hardware.GetAmbient(), Function() opt.Hardware.GetHumidity())
+            plugin.GetType("Mux6xBarG3.modMain").GetMethod("Start").Invoke(Nothing, {Host, temperature, TempOption})
+            Microscope = options.CreateInstance("AuxIOAssist.clsMicroscopeOpt")
+            Microscope.AddNotifier(Host.QstStatus)
+            Microscope.Initialize3(portMicroscope, Host)
+            For i As Integer = 0 To TestClasses.GetUpperBound(0)
+                Dim test As clsQSTTestNET = plugin.CreateInstance("Mux6xBarG3." & TestClasses(i, 0))
+                test.UserName = CStr(test.Setup)
+                test.Key = test.TestIDandSetup
+                test.SetDBase(settingsDb)
+                Host.QuasiParameters.TestListLegacy.Add(test.Key, New TestShell With {.Key = test.Key, .TestPtr = test, .TestID = test.TestID, .UserName = test.UserName, .Setup = test.Setup})
+                controlNames(test.Key) = TestClasses(i, 1)
+                lstTests.Items.Add(test.Key)
+            Next
+            Host.GetMainModNew.RootForm = Me
+            Text = "Host - tests"
+            Size = New Size(1200, 800)
+            Dim bar As New FlowLayoutPanel With {.Dock = DockStyle.Top, .AutoSize = True}
+            bar.Controls.AddRange({cmdRun, cmdAbort, cmd12x, cmdDiag, cmdMicroscope})
+            Controls.AddRange({pnlTest, lstTests, bar, lblStatus})
+        End Sub
+
+        ''' <summary>The chosen test: its control replaces the one shown (which stores its parameters as it goes).</summary>
+        Private Sub lstTests_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstTests.SelectedIndexChanged
+            CloseControl()
+            Dim test As clsQSTTestNET = Host.QuasiParameters.TestListLegacy(CStr(lstTests.SelectedItem)).TestPtr
+            Host.CurTestParameters = test
+            If controlNames(test.Key) = "" Then Exit Sub
+            ShownControl = plugin.CreateInstance("Mux6xBarG3." & controlNames(test.Key))
+            ShownControl.RunTimeInit(test)
+            Host.QuasiParameters.TestControls(test.Key) = ShownControl
+            ShownControl.MenuPTR.Location = Point.Empty
+            pnlTest.Controls.Add(ShownControl.MenuPTR)
+        End Sub
+
+        Private Sub CloseControl()
+            If ShownControl Is Nothing Then Exit Sub
+            Host.QuasiParameters.TestControls.Remove(ShownControl.OwnerTestKey)
+            ShownControl.MenuPTR.Dispose()
+            ShownControl = Nothing
+        End Sub
+
+        Private Sub cmdRun_Click(sender As Object, e As EventArgs) Handles cmdRun.Click
+            If lstTests.SelectedItem Is Nothing Then Exit Sub
+            Host.QuasiParameters.AbortTest = False
+            Host.QuasiParameters.Start = True
+            Host.QuasiParameters.TestListLegacy(CStr(lstTests.SelectedItem)).RunTest()
+        End Sub
+
+        Private Sub cmdAbort_Click(sender As Object, e As EventArgs) Handles cmdAbort.Click
+            Host.QuasiParameters.AbortTest = True
+        End Sub
+
+        Private Sub tmrStatus_Tick(sender As Object, e As EventArgs) Handles tmrStatus.Tick
+            lblStatus.Text = Host.QstStatus.Message
+        End Sub
+
+        Private Sub cmd12x_Click(sender As Object, e As EventArgs) Handles cmd12x.Click
+            TempOption.ShowUserMenu()
+        End Sub
+
+        Private Sub cmdDiag_Click(sender As Object, e As EventArgs) Handles cmdDiag.Click
+            TempOption.GetHandle.ShowDiagnostics()
+        End Sub
+
+        Private Sub cmdMicroscope_Click(sender As Object, e As EventArgs) Handles cmdMicroscope.Click
+            Microscope.ShowUserMenu()
+        End Sub
+
+        Protected Overrides Sub OnFormClosed(e As FormClosedEventArgs)
+            CloseControl()
+            tmrStatus.Enabled = False
+            TempOption.GetHandle.Terminate()
+            Microscope.Terminate()
+            MyBase.OnFormClosed(e)
+        End Sub
+    End Class
+End Namespace
