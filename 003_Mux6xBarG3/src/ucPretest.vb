@@ -201,6 +201,7 @@ Public Class ucPretest
 
                 grdStats.DataSource = OwnerTest.colResults(AbsHdNum).Results
                 TestGradeTypeBindingSource.DataSource = OwnerTest.colResults(AbsHdNum).Grades
+                DGVRebind(grdGrades)
 
 
             End If
@@ -363,6 +364,7 @@ Public Class ucPretest
         End If
 
         HeadEnabBindingSource.DataSource = OwnerTest.HeadEnableArray
+        DGVRebind(grdBar)
         RefreshGRDStat(0)
         PlotResults()
     End Sub
