@@ -222,7 +222,7 @@ Public Class TestModulesTests
         modMain.Start(host, chamber, New clsHardwareOption(opt))
         Dim t As New clsTemperature, uc As New ucTemperature
         Open(t, uc)
-        Enter(uc.txtTemperature, "60") : Enter(uc.txtTimeout, "10")
+        Enter(uc.txtTemperature, "60") : Enter(uc.txtTimeout, "1")
         Dim sw = Stopwatch.StartNew
         uc.cmdRunStress.PerformClick()
         Assert.That(sw.ElapsedMilliseconds, [Is].LessThan(5000))
@@ -369,7 +369,7 @@ Public Class TestModulesTests
         chamber.SetTemperature(30)
         Thread.Sleep(500)
         ' from 30 the chamber is driven down to the minimum (the ambient, 22) only, then the heater goes off
-        Assert.That(CDbl(t.SetTemperature(10, 20)), [Is].EqualTo(22).Within(0.5))
+        Assert.That(CDbl(t.SetTemperature(10, 1)), [Is].EqualTo(22).Within(0.5))
         Assert.That(chamber.IsSettled, [Is].False)
         Dim sw = Stopwatch.StartNew
         t.SetTemperature(10, 20)

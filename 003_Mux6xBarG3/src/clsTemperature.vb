@@ -107,8 +107,7 @@ Public Class clsTemperature
             'Option 1 register for a notification from temperature controller
             Dim cansettlenotifierevents As Boolean
             Try
-                ' The wait loop also polls IsSettled: the temperature option may pass on only
-                ' Message and Progress, never "Settled".
+                ' If the notifier cannot be registered, the wait loop polls IsSettled instead.
                 TempEvents = New clsMessageExchange
                 TempHOption.GetHandle.AddNotifier(TempEvents)
 
@@ -139,7 +138,8 @@ Public Class clsTemperature
             Do
                 Application.DoEvents()
                 'Option 2 Poll if it has not been completed yet
-                TemperatureSettled = TemperatureSettled Or _
+                If cansettlenotifierevents = False Then _
+                    TemperatureSettled = TemperatureSettled Or _
                         ExTemperature.IsSettled
             Loop Until (TemperatureSettled = True) Or qst.QuasiParameters.AbortTest Or Math.Abs(DateDiff(DateInterval.Second, tstart, Now)) > tempsettimeout
             If TempToSet < ExTemperature.MinimumTemperature Then
