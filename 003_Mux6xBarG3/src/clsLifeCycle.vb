@@ -495,7 +495,7 @@ Public Class clsLifeCycle
                 ' AbortTest can be set during DoEvents, by UpdateNodeParameter when a parameter is
                 ' missing, or by DoRunSingleIteration when no head was measured. It is checked
                 ' once per node visit.
-                Do While (EndReached = False) And Not AbortTest
+                Do While (EndReached = False) And Not qst.QuasiParameters.AbortTest
                     Select Case (NodeAr(NodeIDx).LoopOption)
                         Case LoopOptions.lUpdate
                             ' An update node sets its parameter once per visit and has no loop of
@@ -1091,7 +1091,7 @@ Public Class clsLifeCycle
                             End If
                         End If
                     End If
-                    If VirtualCycle >= 1 AndAlso IsNumeric(MeasVals.Rows(nlg).Item(rlcnt + 1)) Then
+                    If VirtualCycle >= 1 AndAlso IsNumeric(MeasVals.Rows(0).Item(rlcnt + 1)) Then
                         If TestFail(RulesAr(rlcnt).Min, Val(MeasVals.Rows(0).Item(rlcnt + 1))) Then
                             TheGrade(0) = "<"
                             TheGrade(1) = RulesAr(rlcnt).Min.ToString
@@ -1729,7 +1729,7 @@ Public Class clsLifeCycle
                             If DataPTR.State <> ConnectionState.Closed Then DataPTR.Close()
                         End Try
                     Next
-                    If AbortTest Then Exit While
+                    If qst.QuasiParameters.AbortTest Then Exit While
                 End If
                 ' Skips the second head of a pair, which was already measured with the first.
                 ResultCounter += 1 + FirstResult
@@ -1811,7 +1811,7 @@ Public Class clsLifeCycle
             For i = 0 To TestsAr.Count - 1
                 ' Periods are not allowed in Access field names, so the "Stat-Result-Test.User"
                 ' column names use underscores instead.
-                dstr = (ResultNet.GetStatColumnNameByIDX(TestsAr(i).Stat) & "-" & TestsAr(i).Result & "-" & TestsAr(i).TestID & "." & qst.QuasiParameters.TestListLegacy(TestsAr(i).TestKey).UserName).Replace(".", "_")
+                dstr = (ResultNet.GetStatColumnNameByIDX(TestsAr(i).Stat) & "-" & TestsAr(i).Result & "-" & qst.QuasiParameters.TestListLegacy(TestsAr(i).TestKey).TestID & "." & qst.QuasiParameters.TestListLegacy(TestsAr(i).TestKey).UserName).Replace(".", "_")
                 _DataColumns.Add(dstr)
             Next
             If (Not DataPTR Is Nothing) Then

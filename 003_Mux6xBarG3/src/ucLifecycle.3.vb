@@ -136,7 +136,7 @@ Partial Public Class ucLifecycle
                         End If
 
                         Dim nd1 As TreeNode = Lookup(tv, AltUID)
-                        NewNode = ParCollection.Insert(Lookup(tv, nd.Name).Index - 1, "_" & AltUID, nd1.Text, nd1.ImageIndex, nd1.SelectedImageIndex)
+                        NewNode = ParCollection.Insert(Lookup(tv, nd.Name).Index, "_" & AltUID, nd1.Text, nd1.ImageIndex, nd1.SelectedImageIndex)
                         NewNode.ForeColor = Lookup(tv, AltUID).ForeColor
 
                         'Copy all children nodes
@@ -156,6 +156,7 @@ Partial Public Class ucLifecycle
             Loop
             'remove from treeview
             RemoveNode(tv, nd.Name)
+            UpdateSortIndex(tv.Nodes)
 
             Call RefreshNodeControls("")
             lNodeApp = Nothing

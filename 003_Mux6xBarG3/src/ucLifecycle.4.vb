@@ -56,9 +56,9 @@ Partial Public Class ucLifecycle
                     End If
                 Next
                 PointIdx = 0
-                For RowIdx = 0 To NumRows - 1S
-                    myRow = rs.Rows(RowIdx)
-                    For ColIdx = 0 To NumCols - 1S
+                For ColIdx = 0 To NumCols - 1S
+                    For RowIdx = 0 To NumRows - 1S
+                        myRow = rs.Rows(RowIdx)
                         XVals(PointIdx) = CSng(myRow(2))
                         ' Non-numeric cells are skipped without advancing PointIdx, so later
                         ' values move up to fill the gap.

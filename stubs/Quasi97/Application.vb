@@ -133,13 +133,13 @@ Namespace Quasi97
         End Sub
     End Class
 
-    ''' <summary>Registered tests by key; a missing key gives Nothing.</summary>
+    ''' <summary>Registered tests by key; a missing key (or none) gives Nothing.</summary>
     Public Class clsTestList
         Inherits Dictionary(Of String, TestShell)
         Default Public Shadows ReadOnly Property Item(key As String) As TestShell
             Get
                 Dim t As TestShell = Nothing
-                TryGetValue(key, t)
+                If key IsNot Nothing Then TryGetValue(key, t)
                 Return t
             End Get
         End Property
