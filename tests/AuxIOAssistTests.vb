@@ -37,12 +37,6 @@ Public Class AuxIOAssistTests
     Return opt
   End Function
 
-  Private Shared Function Board(port As String) As clsIF
-    Dim intrf As New clsIF
-    intrf.Initialize(port)
-    Return intrf
-  End Function
-
   Private Shared Sub Pump(until As Func(Of Boolean))
     Dim sw = Stopwatch.StartNew()
     Do Until until() OrElse sw.ElapsedMilliseconds > 3000

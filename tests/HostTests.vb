@@ -29,12 +29,6 @@ Public Class HostTests
         Return f
     End Function
 
-    Private Shared Function Board(port As String) As clsIF
-        Dim intrf As New clsIF
-        intrf.Initialize(port)
-        Return intrf
-    End Function
-
     <Test> Public Sub M1_StartSetsThePluginGlobalsAndPowersThePresentBoards()
         modMain.BoardPresent = New Boolean(5) {}
         modMain.VividColors = New Color(7) {}

@@ -32,10 +32,7 @@ Public Class LifecycleTests
     End Sub
 
     Private Sub Closer_Tick(sender As Object, e As EventArgs) Handles Closer.Tick
-        For Each f In System.Windows.Forms.Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList()
-            Boxes.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-            f.Close()
-        Next
+        CloseMessageBoxes(Boxes)
     End Sub
 
     Private Shared Function Node(uid As String, parent As String, sort As Integer, opt As clsLifeCycle.LoopOptions, Optional test As String = "",

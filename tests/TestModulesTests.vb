@@ -57,10 +57,7 @@ Public Class TestModulesTests
     End Sub
 
     Private Sub Closer_Tick(sender As Object, e As EventArgs) Handles Closer.Tick
-        For Each f In System.Windows.Forms.Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList()
-            Boxes.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-            f.Close()
-        Next
+        CloseMessageBoxes(Boxes)
     End Sub
 
     ''' <summary>A new settings database in a temp folder, with the tables of SettingsSchema.sql.</summary>
