@@ -13,7 +13,7 @@ Public Class clsPreTest
     Public FailOns As New List(Of PreTestFE)
     Private mvarPauseOption As Short
     Private rslt As ResultNet
-    Private ColRSLTCrossRef() As Short
+    Friend ColRSLTCrossRef() As Short
     Public HeadEnableArray As New List(Of HeadEnab)
     Public HeadSelectionOccured As Boolean
     Public Event OpenTestMenus(ByVal tlist As String())
@@ -306,9 +306,9 @@ Public Class clsPreTest
                             If Not FoundRow Is Nothing Then
                                 'enter result grade into Rule check
                                 If TestFail(RulesAr(Index).pMin, FoundRow(RulesAr(Index).pStat)) Then
-                                    LogGrades.Add(New TestGradeType(qTest.TestID & "." & qTest.UserName, FoundRow(RulesAr(Index).pStat).ToString, ResultNet.GetStatColumnNameByIDX(RulesAr(Index).pStat), "<", RulesAr(Index).pmax.ToString, TestID & "." & UserName))
+                                    LogGrades.Add(New TestGradeType(qTest.TestID & "." & qTest.UserName, FoundRow(RulesAr(Index).pStat).ToString, ResultNet.GetStatColumnNameByIDX(RulesAr(Index).pStat), "<", RulesAr(Index).pMin.ToString, TestID & "." & UserName))
                                 ElseIf TestFail(FoundRow(RulesAr(Index).pStat), RulesAr(Index).pmax) Then
-                                    LogGrades.Add(New TestGradeType(qTest.TestID & "." & qTest.UserName, FoundRow(RulesAr(Index).pStat).ToString, ResultNet.GetStatColumnNameByIDX(RulesAr(Index).pStat), ">", RulesAr(Index).pMin.ToString, TestID & "." & UserName))
+                                    LogGrades.Add(New TestGradeType(qTest.TestID & "." & qTest.UserName, FoundRow(RulesAr(Index).pStat).ToString, ResultNet.GetStatColumnNameByIDX(RulesAr(Index).pStat), ">", RulesAr(Index).pmax.ToString, TestID & "." & UserName))
                                 End If
                             End If
                         End If

@@ -199,8 +199,8 @@ Public Class ucPretest
 
             If AbsHdNum > -1 Then
 
-                grdStats.DataSource = OwnerTest.colResults(AbsHdNum).Results
-                TestGradeTypeBindingSource.DataSource = OwnerTest.colResults(AbsHdNum).Grades
+                grdStats.DataSource = OwnerTest.colResults(OwnerTest.ColRSLTCrossRef(AbsHdNum)).Results
+                TestGradeTypeBindingSource.DataSource = OwnerTest.colResults(OwnerTest.ColRSLTCrossRef(AbsHdNum)).Grades
                 DGVRebind(grdGrades)
 
 
@@ -480,7 +480,7 @@ Public Class ucPretest
             ' Column 1 is the EnabByUser ("ON") check box, so the new value is the head's enable
             ' state.
             If e.ColumnIndex = 1 Then
-                PlotHeadState(grdBar.CurrentCell.RowIndex, grdBar.CurrentCell.Value)
+                PlotHeadState(grdBar.CurrentCell.RowIndex, (grdBar.CurrentCell.Value))
             End If
 
         Catch ex As Exception
