@@ -495,7 +495,7 @@ Public Class clsLifeCycle
                 ' AbortTest can be set during DoEvents, by UpdateNodeParameter when a parameter is
                 ' missing, or by DoRunSingleIteration when no head was measured. It is checked
                 ' once per node visit.
-                Do While (EndReached = False) And Not qst.QuasiParameters.AbortTest
+                Do While (EndReached = False) And Not AbortTest
                     Select Case (NodeAr(NodeIDx).LoopOption)
                         Case LoopOptions.lUpdate
                             ' An update node sets its parameter once per visit and has no loop of
@@ -1729,7 +1729,7 @@ Public Class clsLifeCycle
                             If DataPTR.State <> ConnectionState.Closed Then DataPTR.Close()
                         End Try
                     Next
-                    If qst.QuasiParameters.AbortTest Then Exit While
+                    If AbortTest Then Exit While
                 End If
                 ' Skips the second head of a pair, which was already measured with the first.
                 ResultCounter += 1 + FirstResult

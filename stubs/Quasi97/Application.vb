@@ -42,8 +42,21 @@ Namespace Quasi97
         Public ReadOnly Property QstStatus As New clsStatus
         Public ReadOnly Property Normalization As New clsNormalization
         Public ReadOnly Property GetMainModNew As New clsSubModMain
-        ''' <summary>The test whose parameters the host shows.</summary>
+        ''' <summary>The host the tests belong to: the one started last.</summary>
+        Friend Shared Instance As Application
+        Private _CurTestParameters As Object
+        ''' <summary>Raised when a test becomes the current one, for the host window to show its control.</summary>
+        Public Event CurTestChanged(ByVal test As Object)
+        ''' <summary>The test whose parameters the host shows: setting it asks the host window to show its control.</summary>
         Public Property CurTestParameters As Object
+            Get
+                Return _CurTestParameters
+            End Get
+            Set(value As Object)
+                _CurTestParameters = value
+                RaiseEvent CurTestChanged(value)
+            End Set
+        End Property
 
         ''' <param name="boards">number of 2xBarG3 boards behind the Mux6x (up to 6)</param>
         Public Sub New(Optional boards As Integer = 6)
@@ -53,6 +66,7 @@ Namespace Quasi97
             CurPreampParameters = New clsPreamp(Mux6x)
             QuasiParameters = New clsQuasiParameters(Mux6x, SystemParameters)
             OptionsParameters = New clsOptionsParameters(SystemParameters.NumberOfHeads)
+            Instance = Me
         End Sub
 
         Public Function UserMsgBox(Prompt As String, style As MsgBoxStyle, title As String, owner As Integer) As MsgBoxResult

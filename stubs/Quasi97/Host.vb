@@ -1,10 +1,11 @@
 ' Stand-in for the host program's start and main window: loads 003 (Mux6xBarG3.dll) and 001 (AuxIOAssist.exe)
-' from beside it, hands 003 the host and its hardware options, registers 003's tests and shows their controls.
+' from beside it, hands 003 the host and its hardware options, registers its own basic test and 003's tests and
+' shows their controls, one tab each.
 Imports System.Reflection
 Imports Mono.Data.Sqlite
 
 Namespace Quasi97
-    ''' <summary>The host's window: the list of tests, the chosen test's control, Run / Abort, the status and the hardware options.</summary>
+    ''' <summary>The host's window: the list of tests, the open controls, Run / Abort, the status and the hardware options.</summary>
     Public Class frmHost
         Inherits Form
 
@@ -15,22 +16,29 @@ Namespace Quasi97
             {"clsPreTest", "ucPretest"}, {"clsTemperature", "ucTemperature"}, {"clsLifeCycle", "ucLifecycle"}}
 
         Public ReadOnly Host As New Application
-        ''' <summary>The temperature hardware option (AuxIOAssist.cls12xControlOpt) and the microscope option.</summary>
+        ''' <summary>The temperature hardware option (clsTempOption, around AuxIOAssist.cls12xControlOpt) and the microscope option.</summary>
         Public ReadOnly TempOption As clsHardwareOption
         Public ReadOnly Microscope As Object
         Public WithEvents lstTests As New ListBox With {.Dock = DockStyle.Left, .Width = 170}
-        Public ReadOnly pnlTest As New Panel With {.Dock = DockStyle.Fill, .AutoScroll = True}
+        ''' <summary>One tab per open control, named by its test's key.</summary>
+        Public ReadOnly tabTests As New TabControl With {.Dock = DockStyle.Fill}
         Public ReadOnly lblStatus As New Label With {.Dock = DockStyle.Bottom, .Height = 22, .BorderStyle = BorderStyle.Fixed3D}
         Public WithEvents cmdRun As New Button With {.Text = "Run"}
         Public WithEvents cmdAbort As New Button With {.Text = "Abort"}
+        Public WithEvents cmdClose As New Button With {.Text = "Close"}
         Public WithEvents cmd12x As New Button With {.Text = "12x Control", .AutoSize = True}
         Public WithEvents cmdDiag As New Button With {.Text = "IO Diagnostics", .AutoSize = True}
         Public WithEvents cmdMicroscope As New Button With {.Text = "Microscope", .AutoSize = True}
         Private WithEvents tmrStatus As New Timer With {.Interval = 200, .Enabled = True}
         Private ReadOnly plugin As Assembly
         Private ReadOnly controlNames As New Dictionary(Of String, String)
-        ''' <summary>The control shown for the chosen test, or Nothing.</summary>
-        Public ShownControl As iQSTUserControl
+
+        ''' <summary>The control of the tab in front, or Nothing.</summary>
+        Public ReadOnly Property ShownControl As iQSTUserControl
+            Get
+                Return If(tabTests.SelectedTab Is Nothing, Nothing, Host.QuasiParameters.TestControls(tabTests.SelectedTab.Name))
+            End Get
+        End Property
 
         ''' <param name="settingsDb">the settings database, made from 003's schema when absent</param>
         ''' <param name="port12x">board port of the 12x control option; portMicroscope that of the microscope option</param>
@@ -48,47 +56,78 @@ Namespace Quasi97
             Dim opt As Object = options.CreateInstance("AuxIOAssist.cls12xControlOpt")
             opt.AddNotifier(Host.QstStatus)
             opt.Initialize3(port12x, Host)
-            TempOption = New clsHardwareOption(opt)
             Dim temperature As New Q97Shared.clsTempController(Function() opt.Hardware.GetAmbient(), Function() opt.Hardware.GetHumidity())
+            TempOption = New clsHardwareOption(New clsTempOption(temperature, opt))
             plugin.GetType("Mux6xBarG3.modMain").GetMethod("Start").Invoke(Nothing, {Host, temperature, TempOption})
             Microscope = options.CreateInstance("AuxIOAssist.clsMicroscopeOpt")
             Microscope.AddNotifier(Host.QstStatus)
             Microscope.Initialize3(portMicroscope, Host)
+            Register(New clsResistanceTest, "", settingsDb)
             For i As Integer = 0 To TestClasses.GetUpperBound(0)
-                Dim test As clsQSTTestNET = plugin.CreateInstance("Mux6xBarG3." & TestClasses(i, 0))
-                test.UserName = CStr(test.Setup)
-                test.Key = test.TestIDandSetup
-                test.SetDBase(settingsDb)
-                Host.QuasiParameters.TestListLegacy.Add(test.Key, New TestShell With {.Key = test.Key, .TestPtr = test, .TestID = test.TestID, .UserName = test.UserName, .Setup = test.Setup})
-                controlNames(test.Key) = TestClasses(i, 1)
-                lstTests.Items.Add(test.Key)
+                Register(plugin.CreateInstance("Mux6xBarG3." & TestClasses(i, 0)), TestClasses(i, 1), settingsDb)
             Next
             Host.GetMainModNew.RootForm = Me
+            AddHandler Host.CurTestChanged, AddressOf ShowTest
+            AddHandler Host.GetMainModNew.TestMenusRequested, AddressOf OpenControls
             Text = "Host - tests"
             Size = New Size(1200, 800)
             Dim bar As New FlowLayoutPanel With {.Dock = DockStyle.Top, .AutoSize = True}
-            bar.Controls.AddRange({cmdRun, cmdAbort, cmd12x, cmdDiag, cmdMicroscope})
-            Controls.AddRange({pnlTest, lstTests, bar, lblStatus})
+            bar.Controls.AddRange({cmdRun, cmdAbort, cmdClose, cmd12x, cmdDiag, cmdMicroscope})
+            Controls.AddRange({tabTests, lstTests, bar, lblStatus})
         End Sub
 
-        ''' <summary>The chosen test: its control replaces the one shown (which stores its parameters as it goes).</summary>
+        ''' <summary>Registers a test with the settings database and lists it; control is the name of its control in 003, or "".</summary>
+        Private Sub Register(test As clsQSTTestNET, control As String, settingsDb As String)
+            test.UserName = CStr(test.Setup)
+            test.Key = test.TestIDandSetup
+            test.SetDBase(settingsDb)
+            Host.QuasiParameters.TestListLegacy.Add(test.Key, New TestShell With {.Key = test.Key, .TestPtr = test, .TestID = test.TestID, .UserName = test.UserName, .Setup = test.Setup})
+            controlNames(test.Key) = control
+            lstTests.Items.Add(test.Key)
+        End Sub
+
+        ''' <summary>The chosen test becomes the current one.</summary>
         Private Sub lstTests_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstTests.SelectedIndexChanged
-            CloseControl()
-            Dim test As clsQSTTestNET = Host.QuasiParameters.TestListLegacy(CStr(lstTests.SelectedItem)).TestPtr
-            Host.CurTestParameters = test
-            If controlNames(test.Key) = "" Then Exit Sub
-            ShownControl = plugin.CreateInstance("Mux6xBarG3." & controlNames(test.Key))
-            ShownControl.RunTimeInit(test)
-            Host.QuasiParameters.TestControls(test.Key) = ShownControl
-            ShownControl.MenuPTR.Location = Point.Empty
-            pnlTest.Controls.Add(ShownControl.MenuPTR)
+            Host.CurTestParameters = Host.QuasiParameters.TestListLegacy(CStr(lstTests.SelectedItem)).TestPtr
         End Sub
 
-        Private Sub CloseControl()
-            If ShownControl Is Nothing Then Exit Sub
-            Host.QuasiParameters.TestControls.Remove(ShownControl.OwnerTestKey)
-            ShownControl.MenuPTR.Dispose()
-            ShownControl = Nothing
+        ''' <summary>The current test's control comes to the front, opened if need be.</summary>
+        Private Sub ShowTest(test As Object)
+            Dim page As TabPage = OpenControl(test.Key)
+            If page IsNot Nothing Then tabTests.SelectedTab = page
+        End Sub
+
+        ''' <summary>The controls a plug-in asks for open beside the others.</summary>
+        Private Sub OpenControls(keyList As String())
+            For Each key As String In keyList
+                OpenControl(key)
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' The tab of the test's control, opened if it is not yet, or Nothing for a test without one. A control that is
+        ''' disposed (closed, or disposing itself) loses its tab; it stores its parameters as it goes.
+        ''' </summary>
+        Private Function OpenControl(key As String) As TabPage
+            Dim control As String = ""
+            If Not controlNames.TryGetValue(key, control) OrElse control = "" Then Return Nothing
+            If tabTests.TabPages.ContainsKey(key) Then Return tabTests.TabPages(key)
+            Dim uc As iQSTUserControl = plugin.CreateInstance("Mux6xBarG3." & control)
+            uc.RunTimeInit(Host.QuasiParameters.TestListLegacy(key).TestPtr)
+            Host.QuasiParameters.TestControls(key) = uc
+            uc.MenuPTR.Location = Point.Empty
+            Dim page As New TabPage(key) With {.Name = key, .AutoScroll = True}
+            page.Controls.Add(uc.MenuPTR)
+            tabTests.TabPages.Add(page)
+            AddHandler uc.MenuPTR.Disposed, Sub()
+                                                Host.QuasiParameters.TestControls.Remove(key)
+                                                page.Dispose()
+                                            End Sub
+            Return page
+        End Function
+
+        Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdClose.Click
+            If ShownControl IsNot Nothing Then ShownControl.MenuPTR.Dispose()
         End Sub
 
         Private Sub cmdRun_Click(sender As Object, e As EventArgs) Handles cmdRun.Click
@@ -119,7 +158,9 @@ Namespace Quasi97
         End Sub
 
         Protected Overrides Sub OnFormClosed(e As FormClosedEventArgs)
-            CloseControl()
+            For Each uc As iQSTUserControl In Host.QuasiParameters.TestControls.Values.ToArray
+                uc.MenuPTR.Dispose()
+            Next
             tmrStatus.Enabled = False
             TempOption.GetHandle.Terminate()
             Microscope.Terminate()
