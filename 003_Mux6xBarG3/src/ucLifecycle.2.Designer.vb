@@ -179,6 +179,13 @@ Partial Class ucLifecycle
         CType(Me.TestGradeTypeBindingSource, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ClsTestParamBindingSource, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
+        ' Mono needs a Font on each grid's DefaultCellStyle; it does not fall back to the grid's Font.
+        DataGridViewCellStyle8.Font = Me.tdbTests.Font
+        DataGridViewCellStyle10.Font = Me.grdInfo.Font
+        DataGridViewCellStyle6.Font = Me.grdStats.Font
+        DataGridViewCellStyle14.Font = Me.grdResults.Font
+        DataGridViewCellStyle17.Font = Me.grdResultParams.Font
+        DataGridViewCellStyle20.Font = Me.grdGrades.Font
         '
         '_lblHeadNum_0
         '
@@ -414,7 +421,6 @@ Partial Class ucLifecycle
         Me.tdbTests.AutoGenerateColumns = False
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Control
-        DataGridViewCellStyle1.Font = Me.tdbTests.Font
         DataGridViewCellStyle1.ForeColor = System.Drawing.SystemColors.WindowText
         DataGridViewCellStyle1.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle1.SelectionForeColor = System.Drawing.SystemColors.HighlightText
@@ -791,7 +797,6 @@ Partial Class ucLifecycle
         Me.grdInfo.AutoGenerateColumns = False
         DataGridViewCellStyle9.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle9.BackColor = System.Drawing.SystemColors.Control
-        DataGridViewCellStyle9.Font = Me.grdInfo.Font
         DataGridViewCellStyle9.ForeColor = System.Drawing.SystemColors.WindowText
         DataGridViewCellStyle9.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle9.SelectionForeColor = System.Drawing.SystemColors.HighlightText
@@ -1154,7 +1159,6 @@ Partial Class ucLifecycle
         Me.grdStats.AllowUserToResizeRows = False
         DataGridViewCellStyle12.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle12.BackColor = System.Drawing.SystemColors.Control
-        DataGridViewCellStyle12.Font = Me.grdStats.Font
         DataGridViewCellStyle12.ForeColor = System.Drawing.SystemColors.WindowText
         DataGridViewCellStyle12.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle12.SelectionForeColor = System.Drawing.SystemColors.HighlightText
@@ -1269,7 +1273,6 @@ Partial Class ucLifecycle
         Me.grdResults.AllowUserToResizeRows = False
         DataGridViewCellStyle13.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle13.BackColor = System.Drawing.SystemColors.Control
-        DataGridViewCellStyle13.Font = Me.grdResults.Font
         DataGridViewCellStyle13.ForeColor = System.Drawing.SystemColors.WindowText
         DataGridViewCellStyle13.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle13.SelectionForeColor = System.Drawing.SystemColors.HighlightText
@@ -1319,7 +1322,6 @@ Partial Class ucLifecycle
         Me.grdResultParams.AllowUserToResizeRows = False
         DataGridViewCellStyle16.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle16.BackColor = System.Drawing.SystemColors.Control
-        DataGridViewCellStyle16.Font = Me.grdResultParams.Font
         DataGridViewCellStyle16.ForeColor = System.Drawing.SystemColors.WindowText
         DataGridViewCellStyle16.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle16.SelectionForeColor = System.Drawing.SystemColors.HighlightText
@@ -1387,7 +1389,6 @@ Partial Class ucLifecycle
         Me.grdGrades.AutoGenerateColumns = False
         DataGridViewCellStyle19.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle19.BackColor = System.Drawing.SystemColors.Control
-        DataGridViewCellStyle19.Font = Me.grdGrades.Font
         DataGridViewCellStyle19.ForeColor = System.Drawing.SystemColors.WindowText
         DataGridViewCellStyle19.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle19.SelectionForeColor = System.Drawing.SystemColors.HighlightText
