@@ -124,7 +124,7 @@ Friend Class frmDiag
         BeginInvoke(rdel)
     End Sub
 
-    Private Sub frmDiag_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmDiag_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         RemoveHandler DeviceObj.myRs232.DataReceived, AddressOf datareceivedHandler
     End Sub
 
