@@ -86,8 +86,9 @@ Namespace Quasi97
             lstTests.Items.Add(test.Key)
         End Sub
 
-        ''' <summary>The chosen test becomes the current one.</summary>
-        Private Sub lstTests_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstTests.SelectedIndexChanged
+        ''' <summary>The chosen test becomes the current one (a click on it again reopens its closed control).</summary>
+        Private Sub lstTests_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstTests.SelectedIndexChanged, lstTests.Click
+            If lstTests.SelectedItem Is Nothing Then Exit Sub
             Host.CurTestParameters = Host.QuasiParameters.TestListLegacy(CStr(lstTests.SelectedItem)).TestPtr
         End Sub
 
