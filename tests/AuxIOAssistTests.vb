@@ -27,7 +27,7 @@ Public Class AuxIOAssistTests
   End Sub
 
   <TearDown> Public Sub CloseForms()
-    For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList() : f.Close() : Next
+    TestSupport.CloseAll()
   End Sub
 
   Private Shared Function Connect(progId As String, port As String, Optional l As Listener = Nothing) As Object

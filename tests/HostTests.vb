@@ -16,8 +16,7 @@ Public Class HostTests
     End Sub
 
     <TearDown> Public Sub CloseForms()
-        For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList() : f.Close() : Next
-        IO.Directory.Delete(IO.Path.GetDirectoryName(db), True)
+        TestSupport.CloseAll(IO.Path.GetDirectoryName(db))
     End Sub
 
     <Test> Public Sub M1_StartSetsThePluginGlobalsAndPowersThePresentBoards()

@@ -25,8 +25,7 @@ Public Class LifecycleTests
 
     <TearDown> Public Sub CloseAll()
         boxes.Stop()
-        For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList() : f.Close() : Next
-        IO.Directory.Delete(dir, True)
+        TestSupport.CloseAll(dir)
     End Sub
 
     Private Shared Function Node(uid As String, parent As String, sort As Integer, opt As clsLifeCycle.LoopOptions, Optional test As String = "",

@@ -29,8 +29,7 @@ Public Class TestModulesTests
 
     <TearDown> Public Sub CloseAll()
         boxes.Stop()
-        For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList() : f.Close() : Next
-        IO.Directory.Delete(dir, True)
+        TestSupport.CloseAll(dir)
     End Sub
 
     Private Sub Sql(text As String)

@@ -24,6 +24,12 @@ Module TestSupport
     Return f
   End Function
 
+  ''' <summary>Closes every open form (the host program's window among them), then deletes the folder dir if one is given.</summary>
+  Sub CloseAll(Optional dir As String = Nothing)
+    For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList() : f.Close() : Next
+    If dir IsNot Nothing Then IO.Directory.Delete(dir, True)
+  End Sub
+
   ''' <summary>Pumps messages until the condition holds or ms milliseconds have passed.</summary>
   Sub Pump(until As Func(Of Boolean), Optional ms As Integer = 3000)
     Dim sw = Stopwatch.StartNew()
