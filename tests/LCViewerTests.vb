@@ -94,6 +94,10 @@ Public Class LCViewerTests
         CollectionAssert.AreEqual(cols, form.grdResults.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value))
         CollectionAssert.AreEqual(cols, form.cmbXValue.Items)
         CollectionAssert.AreEqual({0, 1, 2}, form.cmbHead.Items.Cast(Of Object).Select(Function(h) CInt(h)))
+        form.cmbDataSources.SelectedItem = "Data_Other"
+        form.cmdRefresh.PerformClick()
+        CollectionAssert.AreEqual({"TimeStamp (s)"}, form.grdResults.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value))
+        CollectionAssert.AreEqual({"TimeStamp (s)"}, form.cmbXValue.Items)
     End Sub
 
     <Test>

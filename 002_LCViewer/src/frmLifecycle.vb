@@ -80,7 +80,7 @@ Friend Class frmLifecycle
                 Dim sqlCmd As New OleDb.OleDbDataAdapter("SELECT TOP 1 * FROM [" & curTable & "]", dbPTR)
                 Dim dt As DataTable = New DataTable
                 sqlCmd.Fill(dt)
-                dtCols.Clear()
+                dtCols = New List(Of dtColumn)
                 cmbXValue.Items.Clear()
                 For i As Short = 0 To dt.Columns.Count - 1
                     ' HD and CYCLE are key columns and are excluded. Every other column becomes
