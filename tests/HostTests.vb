@@ -53,8 +53,9 @@ Public Class HostTests
         f.Close()
         f = StartHost(db)
         For i = 0 To 4
-            f.lstTests.SelectedItem = keys(i)
             Assert.AreEqual(expected(i), kept(i)(f.Host.QuasiParameters.TestListLegacy(keys(i)).TestPtr), keys(i))
+            f.lstTests.SelectedItem = keys(i)
+            Assert.IsInstanceOf(controls(i), f.ShownControl)
         Next
     End Sub
 End Class

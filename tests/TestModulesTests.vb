@@ -32,8 +32,8 @@ Public Class TestModulesTests
         TestSupport.CloseAll(dir)
     End Sub
 
-    Private Sub Sql(text As String)
-        Using c As New SqliteConnection("Data Source=" & db)
+    Private Sub Sql(text As String, Optional file As String = Nothing)
+        Using c As New SqliteConnection("Data Source=" & If(file, db))
             c.Open()
             Call New SqliteCommand(text, c).ExecuteNonQuery()
         End Using
@@ -188,6 +188,7 @@ Public Class TestModulesTests
     <Test> Public Sub M9_EachTestListsRemovesAndSwitchesItsSetupRecords()
         Dim other = IO.Path.Combine(dir, "other.db")
         IO.File.Copy(db, other)
+        Sql("DELETE FROM [6xMuxG3_Common]; DELETE FROM HGA_Lifecycle_Temperature", other) ' the rows that restoring at the host's start made
         Test("12x_Pretest.1").TestsAr.Add(New clsPreTest.PreTestTe With {.pTestID = "X"})
         For Each t As clsQSTTestNET In {"12x_Constant.1", "12x_PulsingBias.1", "12x_Pretest.1", "12x_Temperature.1"}.Select(AddressOf Test)
             t.StoreParameters()
@@ -246,7 +247,7 @@ Public Class TestModulesTests
     End Sub
 
     <Test> Public Sub StressControl_ShowsTheStoredModeAndTheWarningsOfThePinAndRange()
-        Sql("INSERT INTO [6xMuxG3_Common] (Setup, ReadMode) VALUES (1, 3)")
+        Sql("UPDATE [6xMuxG3_Common] SET ReadMode=3 WHERE Setup=1")
         Dim t As cls12xConstant = Test("12x_Constant.1"), uc As uc12xConstant = Choose("12x_Constant.1")
         Assert.That(uc.cmbBiasMode.Text, [Is].EqualTo("20mA"))
         Assert.That({uc.lblStressVWarning.Text, uc.lblMaxVWarning.Text}, [Is].EqualTo({"(Max 5V)", "(Max 5V)"}))

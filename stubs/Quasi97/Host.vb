@@ -11,9 +11,12 @@ Namespace Quasi97
 
         ''' <summary>The data folder, AppDataPath of the plug-ins.</summary>
         Public Shared ReadOnly DataFolder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "Northwind Instruments Co", "Quasi97")
-        ''' <summary>The tests the host registers, each with its control (Sim12x has none).</summary>
+        ''' <summary>
+        ''' The tests the host registers, each with its control (Sim12x has none), each after the tests that its stored
+        ''' steps may name: it restores them as it registers, and a step is found only among the tests already listed.
+        ''' </summary>
         Private Shared ReadOnly TestClasses As String(,) = {{"Sim12x", ""}, {"cls12xConstant", "uc12xConstant"}, {"cls12xPulsed", "ucPulsedBias"},
-            {"clsPreTest", "ucPretest"}, {"clsTemperature", "ucTemperature"}, {"clsLifeCycle", "ucLifecycle"}}
+            {"clsTemperature", "ucTemperature"}, {"clsPreTest", "ucPretest"}, {"clsLifeCycle", "ucLifecycle"}}
 
         Public ReadOnly Host As New Application
         ''' <summary>The temperature hardware option (clsTempOption, around AuxIOAssist.cls12xControlOpt) and the microscope option.</summary>
@@ -81,6 +84,7 @@ Namespace Quasi97
             test.UserName = CStr(test.Setup)
             test.Key = test.TestIDandSetup
             test.SetDBase(settingsDb)
+            test.RestoreParameters()
             Host.QuasiParameters.TestListLegacy.Add(test.Key, New TestShell With {.Key = test.Key, .TestPtr = test, .TestID = test.TestID, .UserName = test.UserName, .Setup = test.Setup})
             controlNames(test.Key) = control
             lstTests.Items.Add(test.Key)
