@@ -94,10 +94,17 @@ Public Class LCViewerTests
         CollectionAssert.AreEqual(cols, form.grdResults.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value))
         CollectionAssert.AreEqual(cols, form.cmbXValue.Items)
         CollectionAssert.AreEqual({0, 1, 2}, form.cmbHead.Items.Cast(Of Object).Select(Function(h) CInt(h)))
+        ' The last row is current, as a click on it makes it, past the end of the next table's list.
+        form.grdResults.CurrentCell = form.grdResults.Rows(2).Cells(0)
         form.cmbDataSources.SelectedItem = "Data_Other"
+        Dim boxes As New BoxCloser
         form.cmdRefresh.PerformClick()
+        boxes.Stop()
+        CollectionAssert.IsEmpty(boxes.Texts)
         CollectionAssert.AreEqual({"TimeStamp (s)"}, form.grdResults.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value))
         CollectionAssert.AreEqual({"TimeStamp (s)"}, form.cmbXValue.Items)
+        Tick("TimeStamp (s)")
+        Assert.AreEqual("TimeStamp (s)", form.grfData.PeString.SubsetLabels(0))
     End Sub
 
     <Test>

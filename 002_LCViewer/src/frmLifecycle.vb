@@ -80,7 +80,7 @@ Friend Class frmLifecycle
                 Dim sqlCmd As New OleDb.OleDbDataAdapter("SELECT TOP 1 * FROM [" & curTable & "]", dbPTR)
                 Dim dt As DataTable = New DataTable
                 sqlCmd.Fill(dt)
-                dtCols = New List(Of dtColumn)
+                dtCols.Clear()
                 cmbXValue.Items.Clear()
                 For i As Short = 0 To dt.Columns.Count - 1
                     ' HD and CYCLE are key columns and are excluded. Every other column becomes
@@ -95,6 +95,9 @@ Friend Class frmLifecycle
                 ' first Connect.
                 RemoveHandler grdResults.CellValueChanged, AddressOf grdResults_CheckedChanged
                 DtColumnBindingSource.DataSource = dtCols
+                ' The same list is refilled, so the binding is told that it changed (under Mono a new
+                ' list keeps the old current row, past the end of a shorter list).
+                DtColumnBindingSource.ResetBindings(False)
                 AddHandler grdResults.CellValueChanged, AddressOf grdResults_CheckedChanged
 
                 '=================================================================
