@@ -101,6 +101,11 @@ Public Class AuxIOAssistTests
     d.cmdOut.PerformClick()
     Pump(Function() d.txtIn.Text <> "")
     Assert.AreEqual("1", d.txtIn.Text)
+    d.chkContinousRead.Checked = True             ' closed while reading: no more readings
+    d.Close()
+    Environment.SetEnvironmentVariable("AUXIO_ADC", "2.5,1.25,1.25,0,0,0,1,0")
+    Pump(Function() False, 300)
+    Assert.AreEqual(3.75.ToString("F5"), d.txtADC.Text)
   End Sub
 
   <Test> Public Sub A5_MicroscopeShutterFollowsTheFormAndStartStop()
@@ -127,7 +132,8 @@ Public Class AuxIOAssistTests
     Dim scope = Connect("AuxIOAssist.clsMicroscopeOpt", "COM5")
     scope.ShowUserMenu()
     opt.Terminate() : scope.Terminate()
-    Assert.AreEqual(0, intrf.GetRelay(1))
+    Assert.AreEqual(0, Board("COM3").GetRelay(1))
+    Assert.IsFalse(intrf.myRs232.IsOpen)           ' the port is let go
     Assert.IsNull(opt.Hardware)
     Assert.AreEqual(0, System.Windows.Forms.Application.OpenForms.Count)
   End Sub

@@ -171,12 +171,13 @@ Public Class cls12xControlOpt
   End Sub
   Public Sub Terminate() 'throws exception
     If Not (curhdw Is Nothing) Then curhdw.SetTempContPower(False)
-    curhdw.Intrf = Nothing
+    If Not (curhdw Is Nothing) Then curhdw.Intrf = Nothing
     objfrmDiag.Close()
     objfrmUser.DeviceObj = Nothing
     curhdw = Nothing
     objfrmDiag.DeviceObj = Nothing
     objfrmUser.Close()
+    If Not (curIntrf Is Nothing) Then curIntrf.myRs232.Close()
     curIntrf = Nothing
   End Sub
 

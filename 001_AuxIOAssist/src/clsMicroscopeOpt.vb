@@ -106,7 +106,7 @@ Public Class clsMicroscopeOpt
 
 
     ''' <summary>
-    ''' Must run before Status, StartStop, ShowDiagnostics, ShowUserMenu or Terminate, because they
+    ''' Must run before Status, StartStop, ShowDiagnostics or ShowUserMenu, because they
     ''' dereference curhdw or curIntrf. qs is ignored.
     ''' </summary>
     Public Sub Initialize3(ByVal currentapp As String, ByRef qs As Object)
@@ -170,12 +170,13 @@ Public Class clsMicroscopeOpt
     Public Sub Terminate()
         'clean-up link to hardware (e.g. Send shutdown command
         '     to turn off laser, filament, etc.)
-        curhdw.Intrf = Nothing
+        If Not (curhdw Is Nothing) Then curhdw.Intrf = Nothing
         objfrmDiag.Close()
         objfrmUser.DeviceObj = Nothing
         curhdw = Nothing
         objfrmDiag.DeviceObj = Nothing
         objfrmUser.Close()
+        If Not (curIntrf Is Nothing) Then curIntrf.myRs232.Close()
         ' Clearing the WithEvents field detaches curIntrf_UserFeedback. Calls that use curhdw fail
         ' until Initialize3 runs again.
         curIntrf = Nothing

@@ -126,6 +126,7 @@ Friend Class frmDiag
 
     Private Sub frmDiag_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         RemoveHandler DeviceObj.myRs232.DataReceived, AddressOf datareceivedHandler
+        tmr.Dispose()
     End Sub
 
     Private Sub chkContinousRead_CheckedChanged(sender As Object, e As EventArgs) Handles chkContinousRead.CheckedChanged
