@@ -109,13 +109,17 @@ Public Class LCViewerTests
 
     <Test>
     Public Sub L3_PlotDrawsTheTickedResultsOfTheLastCyclesOfTheHead()
+        Sql("UPDATE [Data_Tester] SET [TimeStamp (s)] = NULL WHERE HD = 2 AND CYCLE = 4")
+        Dim boxes As New BoxCloser
         Connect("3")
         form.cmbHead.SelectedIndex = 2
         Tick(Amp)
         Tick(Res)
+        boxes.Stop()
+        CollectionAssert.IsEmpty(boxes.Texts)
         Assert.AreEqual(2, form.grfData.PeData.Subsets)
         Assert.AreEqual(Res, form.grfData.PeString.SubsetLabels(1))
-        CollectionAssert.AreEqual({30, 40, 50}, Xs(1))
+        CollectionAssert.AreEqual({30, -1000000000.0F, 50}, Xs(1))   ' a cycle without X is a null point
         CollectionAssert.AreEqual({5, 6, 7}, Ys(0))
         CollectionAssert.AreEqual({203, 204, 205}, Ys(1))
         Assert.AreEqual(3, form.grdRawData.RowCount)

@@ -403,11 +403,12 @@ Friend Class frmLifecycle
                     For SubsetCounter As Integer = 0 To (ActiveSubsIdx) - 1
                         For PointCounter As Short = 0 To RawData.Rows.Count - 1
                             Dim row As DataRow = RawData.Rows(PointCounter)
-                            ' Every subset gets its own copy of the X values.
-                            .PeData.X(SubsetCounter, PointCounter) = CType(row(XAxisIdx), Single)
+                            ' Every subset gets its own copy of the X values; a non-numeric X such
+                            ' as a null is a null point.
+                            If IsNumeric(row(XAxisIdx)) Then .PeData.X(SubsetCounter, PointCounter) = CType(row(XAxisIdx), Single) Else .PeData.X(SubsetCounter, PointCounter) = CType(.PeData.NullDataValueX, Single)
 
-                            ' Non-numeric cells such as nulls set no Y value and cannot fix the
-                            ' percent factor.
+                            ' Non-numeric cells such as nulls get the null Y value and cannot fix
+                            ' the percent factor.
                             If IsNumeric(row(SubsIdcs(SubsetCounter))) Then
                                 If tmr(SubsetCounter) = 0.0 Then
                                     ' In percent mode the first nonzero numeric value sets the
@@ -418,6 +419,8 @@ Friend Class frmLifecycle
                                 End If
 
                                 .PeData.Y(SubsetCounter, PointCounter) = CType((Val(row(CType((SubsIdcs(SubsetCounter)), Integer))) * (tmr(SubsetCounter))), Single)
+                            Else
+                                .PeData.Y(SubsetCounter, PointCounter) = CType(.PeData.NullDataValue, Single)
                             End If
                         Next
                     Next
