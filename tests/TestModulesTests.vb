@@ -321,6 +321,12 @@ Public Class TestModulesTests
         Dim sw = Stopwatch.StartNew
         t.SetTemperature(10, 20)
         Assert.That(sw.ElapsedMilliseconds, [Is].LessThan(3000))
+        ' heated again after that settled call (once the option has seen the heater off), the chamber is again
+        ' cooled to the minimum before the heater goes off
+        Pump(Function() False, 300)
+        chamber.SetTemperature(50)
+        Thread.Sleep(500)
+        Assert.That(CDbl(t.SetTemperature(10, 2)), [Is].EqualTo(35).Within(0.5))
         modMain.Start(host, Nothing, Nothing)
         Assert.That(t.SetTemperature(10, 20), [Is].EqualTo("0"))
     End Sub

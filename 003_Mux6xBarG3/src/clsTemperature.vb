@@ -97,6 +97,7 @@ Public Class clsTemperature
     ''' converted to text. tempsettimeout is in seconds.
     ''' </summary>
     Public Function SetTemperature(ByVal TempToSet As Double, ByRef tempsettimeout As Integer) As String
+        Dim cansettlenotifierevents As Boolean
         Try
             If ExTemperature Is Nothing Then Return "0"
 
@@ -105,7 +106,6 @@ Public Class clsTemperature
 
             'Wait until temperature is settled
             'Option 1 register for a notification from temperature controller
-            Dim cansettlenotifierevents As Boolean
             Try
                 ' If the notifier cannot be registered, the wait loop polls IsSettled instead.
                 TempEvents = New clsMessageExchange
@@ -118,11 +118,12 @@ Public Class clsTemperature
 
 
             ' Below the controller minimum, the chamber is driven only to the minimum, and only if
-            ' it is above it now. Otherwise it counts as settled, and the heater is turned off
-            ' after the wait.
+            ' it is above it now, waiting until it settles there. Otherwise it counts as settled,
+            ' and the heater is turned off after the wait.
             If TempToSet < ExTemperature.MinimumTemperature Then
                 If ExTemperature.GetTemperature > ExTemperature.MinimumTemperature Then
                     ExTemperature.SetTemperature(ExTemperature.MinimumTemperature)
+                    TemperatureSettled = ExTemperature.IsSettled
                 Else
                     TemperatureSettled = True
                 End If
@@ -156,6 +157,10 @@ Public Class clsTemperature
 
         Catch ex As Exception
             ExceptionHandler("SetTemperature", ex, ErrModID)
+            If cansettlenotifierevents And TempEvents IsNot Nothing Then
+                TempHOption.GetHandle.RemoveNotifier(TempEvents)
+                TempEvents = Nothing
+            End If
             Return ""
         End Try
     End Function
