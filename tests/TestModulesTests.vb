@@ -153,6 +153,9 @@ Public Class TestModulesTests
         chamber.Tau = 0.3
         ' from the ambient (35) the chamber is within its band of 60 after about 1.2 s
         Enter(uc.txtTemperature, "60") : Enter(uc.txtTimeout, "20")
+        ' a cleared soak time is not taken: the box shows the stored value again
+        Enter(uc.txtSoakTime, "30") : Enter(uc.txtSoakTime, "")
+        Assert.That(t.SoakTime = 30 And uc.txtSoakTime.Text = "30")
         Dim sw = Stopwatch.StartNew
         uc.cmdRunStress.PerformClick()
         Assert.That(sw.ElapsedMilliseconds, [Is].LessThan(5000))

@@ -129,20 +129,23 @@ Public Class ucTemperature
     End Sub
 
     Private Sub txtSoakTime_Leave(eventSender As System.Object, eventArgs As System.EventArgs) Handles txtSoakTime.Leave
-        ' CSng throws on empty or non-numeric text; the box is then rewritten from the stored
+        Dim NewSoakTime As Single
+        ' Empty or non-numeric text is not stored; the box is then rewritten from the stored
         ' value, so "025" shows as "25".
-        OwnerTest.SoakTime = CSng(txtSoakTime.Text)
+        If Single.TryParse(txtSoakTime.Text, NewSoakTime) Then OwnerTest.SoakTime = NewSoakTime
         txtSoakTime.Text = OwnerTest.SoakTime
     End Sub
 
     Private Sub txtTemperature_Leave(eventSender As System.Object, eventArgs As System.EventArgs) Handles txtTemperature.Leave
-        OwnerTest.Temperature = Single.Parse(txtTemperature.Text)
+        Dim NewTemperature As Single
+        If Single.TryParse(txtTemperature.Text, NewTemperature) Then OwnerTest.Temperature = NewTemperature
         txtTemperature.Text = OwnerTest.Temperature
     End Sub
 
     Private Sub txtTimeout_Leave(eventSender As System.Object, eventArgs As System.EventArgs) Handles txtTimeout.Leave
-        ' Int32.Parse accepts only whole numbers, so "3600.5" throws.
-        OwnerTest.Timeout = Int32.Parse(txtTimeout.Text)
+        Dim NewTimeout As Integer
+        ' Int32.TryParse accepts only whole numbers, so "3600.5" is not stored either.
+        If Int32.TryParse(txtTimeout.Text, NewTimeout) Then OwnerTest.Timeout = NewTimeout
         txtTimeout.Text = OwnerTest.Timeout
     End Sub
 
