@@ -130,7 +130,7 @@ Module modMain
                     If done Then
                         qst.Barx2G3Parameters.SettingsProgrammed = True
                     Else 'Turn OFF SERCLK to Settle Preamp
-                        qst.Mux6x.SetRegBits(REGS.INT6xCONFIG, REGBITS.int6xSTATUS_POWER, (1 << i))
+                        qst.Mux6x.SetRegBits(REGS.INT6xCONFIG, REGBITS.int6xSTATUS_POWER, (1 << (i Mod 6)))
                         qst.Barx2G3Parameters.ReprogramRegisters = True
                     End If
                 End If
