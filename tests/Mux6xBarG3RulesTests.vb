@@ -28,6 +28,8 @@ Public Class Mux6xBarG3RulesTests
         Assert.That(modMain.Validate(10, 0, 10, 2), [Is].True)
         Assert.That(modMain.Validate(-1, 0, 10), [Is].False)
         Assert.That(modMain.Validate(3, 0, 10, 2), [Is].False)
+        Assert.That(modMain.Validate(0.3, 0, 10, 0.1), [Is].True)
+        Assert.That(modMain.Validate(0.35, 0, 10, 0.1), [Is].False)
     End Sub
 
     <Test>

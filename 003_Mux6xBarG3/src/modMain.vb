@@ -209,9 +209,9 @@ Module modMain
         ' False. data is never written back despite being ByRef.
         savedData = data
         If savedData >= Min And savedData <= max Then
-            ' Mod on Doubles is exact, so fractional steps often fail: 0.3 Mod 0.1 is not 0. A
-            ' resol of 0 yields NaN, which never equals 0, so the call returns False.
-            If savedData Mod resol = 0 Then
+            ' The quotient is compared with its nearest whole number within a millionth of a step,
+            ' as 0.3 Mod 0.1 is not exactly 0. A resol of 0 yields NaN, so the call returns False.
+            If Math.Abs(savedData / resol - Math.Round(savedData / resol)) < 0.000001 Then
                 Validate = True
             End If
         End If
