@@ -115,6 +115,10 @@ Public Class TestModulesTests
         Assert.That(Stat(Grid(uc), "Cycles"), [Is].EqualTo("1000.0000"))
         Assert.That(Stat(Grid(uc), "Duration (s)"), [Is].EqualTo("0.012"))
         Assert.That(uc._shpPower_0.Checked)
+        ' a head set in mV is driven with its bias as it is
+        uc._cmbBiasUnits_0.SelectedIndex = 1
+        uc.cmdRunStress.PerformClick()
+        Assert.That(b0.Dac(7), [Is].EqualTo(1.5F))
         Assert.That(boxes.Texts, [Is].Empty)
     End Sub
 

@@ -480,8 +480,8 @@ Public Class cls12xPulsed
 
     ''' <summary>
     ''' Searches the aux bias that gives the requested readback; in VoltageAmp mode the value is
-    ''' written once in volts with no search, aux channels 0 and 1 going to AuxBias 0 and 1 and
-    ''' channels 2 and 3 to AuxBias 6 and 7.
+    ''' written once in volts with no search and returned, aux channels 0 and 1 going to AuxBias 0
+    ''' and 1 and channels 2 and 3 to AuxBias 6 and 7.
     ''' </summary>
     Function FindBias(ByRef auxchan As Short, ByRef Bias As Single, ByRef biasunit As Short) As Single
         ' Damping per pass: the first step goes only 50 percent and the second 90 percent of the
@@ -501,6 +501,7 @@ Public Class cls12xPulsed
                 Else
                     qst.Barx2G3Parameters.AuxBias(CShort(6 + auxchan Mod 2)) = Bias ' in volts
                 End If
+                FindBias = Bias
             Else
                 If auxchan \ 2 = 0 Then
                     ' Aux channels 0 and 1 are read through mux address 153; the previous address
