@@ -100,6 +100,7 @@ Public Class TestModulesTests
 
     <Test> Public Sub M4_PulsedBiasPulsesTheBoardsAndTheHostsRunReportsIt()
         Dim t As cls12xPulsed = Test("12x_PulsingBias.1"), uc As ucPulsedBias = Choose("12x_PulsingBias.1")
+        Assert.That(uc.cmbBiasMode.Items.Cast(Of Object).Select(Function(m) uc.cmbBiasMode.GetItemText(m)), [Is].EqualTo({"5000mV", "20mA", "5mA", "2mA"}))
         Enter(uc.txtOnTime, "6") : Enter(uc.txtOffTime, "6") : Enter(uc.txtCycles, "1000")
         uc._chkReadStress_0.Checked = True : Enter(uc._txtReadBias_0, "1.5")
         uc.cmdRunStress.PerformClick()

@@ -241,6 +241,7 @@ Partial Public Class ucPulsedBias
             Me.cmbBiasMode.ValueMember = "V"
             Me.cmbBiasMode.DisplayMember = "D"
             FillBiasModeCMB(dtStressBiasModes)
+            Me.cmbBiasMode.DataSource = dtStressBiasModes
 
             txtClampingVoltage.Text = CStr(OwnerTest.ClampingV)
             Me.cmbBiasMode.SelectedValue = OwnerTest.ReadMode(0)
