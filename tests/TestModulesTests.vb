@@ -73,6 +73,9 @@ Public Class TestModulesTests
         uc._chkReadStress_0.Checked = True : uc._cmbBiasUnits_0.SelectedIndex = 1 : Enter(uc._txtReadBias_0, "100")
         uc._chkReadStress_3.Checked = True : Enter(uc._txtReadBias_3, "2")
         uc._chkWriteStress_3.Checked = True : uc.chkMeasureRes.Checked = True
+        ' an emptied box keeps the value it had
+        Enter(uc._txtAuxBias_0, "")
+        Assert.That(uc._txtAuxBias_0.Text, [Is].EqualTo(CStr(t.AuxBias(0))))
         uc.cmdRunStress.PerformClick()
         Dim b0 = host.Mux6x.Boards(0), b1 = host.Mux6x.Boards(1)
         Assert.That(b0.Dac(7), [Is].EqualTo(2.5).Within(0.01))

@@ -366,65 +366,78 @@ Partial Public Class uc12xConstant
 
   Private Sub txtAuxBias_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
     Dim Index As Short = Array.IndexOf(txtAuxBias, eventSender)
-    ' Single.Parse uses the current culture and throws on empty or non-numeric text. No handler
-    ' here catches it, so the stored value is left as it was. Writing the text back from OwnerTest
-    ' shows the value the property now holds.
-    OwnerTest.AuxBias(Index) = Single.Parse(txtAuxBias(Index).Text)
+    ' Single.TryParse uses the current culture and rejects empty or non-numeric text, so the
+    ' stored value is then left as it was. Writing the text back from OwnerTest shows the value
+    ' the property now holds.
+    Dim NewValue As Single
+    If Single.TryParse(txtAuxBias(Index).Text, NewValue) Then OwnerTest.AuxBias(Index) = NewValue
     txtAuxBias(Index).Text = OwnerTest.AuxBias(Index)
   End Sub
   Private Sub txtAuxBiasMax_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAuxBiasMax.Leave
     ' Only element 0 of the limits is edited, so one min/max pair is shown for all channels.
-    OwnerTest.AuxBiasMax(0) = Single.Parse(txtAuxBiasMax.Text)
+    Dim NewValue As Single
+    If Single.TryParse(txtAuxBiasMax.Text, NewValue) Then OwnerTest.AuxBiasMax(0) = NewValue
     txtAuxBiasMax.Text = OwnerTest.AuxBiasMax(0)
   End Sub
   Private Sub txtAuxBiasMin_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAuxBiasMin.Leave
-    OwnerTest.AuxBiasMin(0) = Single.Parse(txtAuxBiasMin.Text)
+    Dim NewValue As Single
+    If Single.TryParse(txtAuxBiasMin.Text, NewValue) Then OwnerTest.AuxBiasMin(0) = NewValue
     txtAuxBiasMin.Text = OwnerTest.AuxBiasMin(0)
   End Sub
   Private Sub txtAuxBiasPercent_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAuxBiasPercent.Leave
-    OwnerTest.AuxBiasPercent = Single.Parse(txtAuxBiasPercent.Text)
+    Dim NewValue As Single
+    If Single.TryParse(txtAuxBiasPercent.Text, NewValue) Then OwnerTest.AuxBiasPercent = NewValue
     txtAuxBiasPercent.Text = OwnerTest.AuxBiasPercent
   End Sub
 
   Private Sub txtClampingVoltage_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtClampingVoltage.Leave
-    OwnerTest.ClampingV = Single.Parse(txtClampingVoltage.Text)
+    Dim NewValue As Single
+    If Single.TryParse(txtClampingVoltage.Text, NewValue) Then OwnerTest.ClampingV = NewValue
     txtClampingVoltage.Text = OwnerTest.ClampingV
   End Sub
   Private Sub txtField_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtField.Leave
-    OwnerTest.MagneticField = Single.Parse(txtField.Text)
+    Dim NewValue As Single
+    If Single.TryParse(txtField.Text, NewValue) Then OwnerTest.MagneticField = NewValue
     txtField.Text = OwnerTest.MagneticField
   End Sub
 
   Private Sub txtInterval_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtInterval.Leave
-    OwnerTest.StressTime = Single.Parse(txtInterval.Text)
+    Dim NewValue As Single
+    If Single.TryParse(txtInterval.Text, NewValue) Then OwnerTest.StressTime = NewValue
     txtInterval.Text = OwnerTest.StressTime
   End Sub
 
   Private Sub txtReadBias_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
     Dim Index As Short = Array.IndexOf(txtReadBias, eventSender)
-    OwnerTest.StressBias(Index) = Single.Parse(txtReadBias(Index).Text)
+    Dim NewValue As Single
+    If Single.TryParse(txtReadBias(Index).Text, NewValue) Then OwnerTest.StressBias(Index) = NewValue
     txtReadBias(Index).Text = OwnerTest.StressBias(Index)
   End Sub
   Private Sub txtReadBiasMax_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtReadBiasMax.Leave
-    OwnerTest.ReadBiasMax(0) = Single.Parse(txtReadBiasMax.Text)
+    Dim NewValue As Single
+    If Single.TryParse(txtReadBiasMax.Text, NewValue) Then OwnerTest.ReadBiasMax(0) = NewValue
     txtReadBiasMax.Text = OwnerTest.ReadBiasMax(0)
   End Sub
   Private Sub txtReadBiasMin_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtReadBiasMin.Leave
-    OwnerTest.ReadBiasMin(0) = Single.Parse(txtReadBiasMin.Text)
+    Dim NewValue As Single
+    If Single.TryParse(txtReadBiasMin.Text, NewValue) Then OwnerTest.ReadBiasMin(0) = NewValue
     txtReadBiasMin.Text = OwnerTest.ReadBiasMin(0)
   End Sub
   Private Sub txtReadBiasPercent_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtReadBiasPercent.Leave
-    OwnerTest.BiasPercent = Single.Parse(txtReadBiasPercent.Text)
+    Dim NewValue As Single
+    If Single.TryParse(txtReadBiasPercent.Text, NewValue) Then OwnerTest.BiasPercent = NewValue
     txtReadBiasPercent.Text = OwnerTest.BiasPercent
   End Sub
 
   Private Sub txtWriteCurrent_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtWriteCurrent.Leave
-    OwnerTest.WriteCurrent = Single.Parse(txtWriteCurrent.Text)
+    Dim NewValue As Single
+    If Single.TryParse(txtWriteCurrent.Text, NewValue) Then OwnerTest.WriteCurrent = NewValue
     txtWriteCurrent.Text = OwnerTest.WriteCurrent
   End Sub
 
   Private Sub txtWriteFreq_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtWriteFreq.Leave
-    OwnerTest.WriteFrequency = Single.Parse(txtWriteFreq.Text)
+    Dim NewValue As Single
+    If Single.TryParse(txtWriteFreq.Text, NewValue) Then OwnerTest.WriteFrequency = NewValue
     txtWriteFreq.Text = OwnerTest.WriteFrequency
   End Sub
 

@@ -85,9 +85,10 @@ Partial Public Class ucPulsedBias
 
     Private Sub txtField_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtField.Leave
 
-        ' Single.Parse throws on empty or non-numeric text. The box is then refilled from the
-        ' property, so it shows the value actually held.
-        OwnerTest.MagneticField = Single.Parse(txtField.Text)
+        ' Empty or non-numeric text is not taken. The box is then refilled from the property, so
+        ' it shows the value actually held.
+        Dim NewValue As Single
+        If Single.TryParse(txtField.Text, NewValue) Then OwnerTest.MagneticField = NewValue
         txtField.Text = CStr(OwnerTest.MagneticField)
 
     End Sub
@@ -323,56 +324,64 @@ Partial Public Class ucPulsedBias
 
     Private Sub txtClampingVoltage_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtClampingVoltage.Leave
 
-        OwnerTest.ClampingV = Single.Parse(txtClampingVoltage.Text)
+        Dim NewValue As Single
+        If Single.TryParse(txtClampingVoltage.Text, NewValue) Then OwnerTest.ClampingV = NewValue
         txtClampingVoltage.Text = CStr(OwnerTest.ClampingV)
 
     End Sub
 
     Private Sub txtCycles_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtCycles.Leave
 
-        ' Integer.Parse rejects decimals such as "10.5", so cycle counts must be whole numbers.
-        OwnerTest.Cycles = Integer.Parse(txtCycles.Text)
+        ' Integer.TryParse rejects decimals such as "10.5", so cycle counts must be whole numbers.
+        Dim NewValue As Integer
+        If Integer.TryParse(txtCycles.Text, NewValue) Then OwnerTest.Cycles = NewValue
         txtCycles.Text = CStr(OwnerTest.Cycles)
 
     End Sub
 
     Private Sub txtOffTime_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOffTime.Leave
 
-        OwnerTest.OffTime = Single.Parse(txtOffTime.Text)
+        Dim NewValue As Single
+        If Single.TryParse(txtOffTime.Text, NewValue) Then OwnerTest.OffTime = NewValue
         txtOffTime.Text = CStr(OwnerTest.OffTime)
 
     End Sub
 
     Private Sub txtOnTime_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOnTime.Leave
 
-        OwnerTest.OnTime = Single.Parse(txtOnTime.Text)
+        Dim NewValue As Single
+        If Single.TryParse(txtOnTime.Text, NewValue) Then OwnerTest.OnTime = NewValue
         txtOnTime.Text = CStr(OwnerTest.OnTime)
 
     End Sub
 
     Private Sub txtReadBias_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         Dim Index As Short = CShort(Array.IndexOf(txtReadBias, eventSender))
-        OwnerTest.ReadBias(Index) = Single.Parse(txtReadBias(Index).Text)
+        Dim NewValue As Single
+        If Single.TryParse(txtReadBias(Index).Text, NewValue) Then OwnerTest.ReadBias(Index) = NewValue
         txtReadBias(Index).Text = CStr(OwnerTest.ReadBias(Index))
     End Sub
 
     Private Sub txtReadBiasMax_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtReadBiasMax.Leave
 
-        OwnerTest.ReadBiasMax(0) = Single.Parse(txtReadBiasMax.Text)
+        Dim NewValue As Single
+        If Single.TryParse(txtReadBiasMax.Text, NewValue) Then OwnerTest.ReadBiasMax(0) = NewValue
         txtReadBiasMax.Text = CStr(OwnerTest.ReadBiasMax(0))
 
     End Sub
 
     Private Sub txtReadBiasMin_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtReadBiasMin.Leave
 
-        OwnerTest.ReadBiasMin(0) = Single.Parse(txtReadBiasMin.Text)
+        Dim NewValue As Single
+        If Single.TryParse(txtReadBiasMin.Text, NewValue) Then OwnerTest.ReadBiasMin(0) = NewValue
         txtReadBiasMin.Text = CStr(OwnerTest.ReadBiasMin(0))
 
     End Sub
 
     Private Sub txtReadBiasPercent_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtReadBiasPercent.Leave
 
-        OwnerTest.BiasPercent = Single.Parse(txtReadBiasPercent.Text)
+        Dim NewValue As Single
+        If Single.TryParse(txtReadBiasPercent.Text, NewValue) Then OwnerTest.BiasPercent = NewValue
         txtReadBiasPercent.Text = CStr(OwnerTest.BiasPercent)
 
     End Sub
