@@ -85,10 +85,12 @@ Public Class TestModulesTests
         Assert.That(uc.cmdStressOff.Enabled And Not uc.cmdRunStress.Enabled)
         uc.cmdStressOff.PerformClick()
         Assert.That(b0.Dac(7) = 0 And Not b1.ReadOn(0))
+        Assert.That(host.QSTHardware.PrWrRdMode, [Is].EqualTo(1))
 
         host.QuasiParameters.CurrentHead = 3
         t.RunTest()
         Assert.That(Stat(Grid(uc), "Bias"), [Is].EqualTo("2.0000"))
+        Assert.That(CSng(Stat(Grid(uc), "Duration (s)")), [Is].GreaterThan(0))
         Assert.That(Stat(Grid(uc), "Write Current (mA)"), [Is].EqualTo("40"))
         Assert.That(Stat(Grid(uc), "Resistance (Ohm)"), [Is].EqualTo("47.50"))
         host.OptionsParameters.hdSelect.Value(5, 1) = False

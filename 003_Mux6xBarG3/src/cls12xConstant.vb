@@ -343,15 +343,17 @@ Public Class cls12xConstant
     'Perform the entire stress loop
     '-------------------------------------+-------------------------------------
     Public Function RunStress(Optional ByRef DoPartial As Short = 0) As Single Implements iStressModule.RunStress
-        Dim HdMuxAddr As Short
+        ' The stopwatch, start times, write mask and board order are kept from the setup call for
+        ' a DoPartial -1 call that ends the stress.
+        Static HdMuxAddr As Short
         Dim oldFreqSynth As Single
         Dim WriteElapsed As Single
         Dim i, j As Short
-        Dim prWrRdMode As Short
+        Static prWrRdMode As Short
         Dim WorkingHead As Short
-        Dim StressTimeMs As New CStopWatchMM
+        Static StressTimeMs As New CStopWatchMM
 
-        Dim WriteStartTime(5) As Single
+        Static WriteStartTime(5) As Single
         Dim ActualTimeMS As Single
 
         Dim resistancegain As Short
@@ -382,6 +384,8 @@ Public Class cls12xConstant
             If DoPartial >= 0 Then
                 qst.QuasiParameters.AbortTest = False
                 AbortTest = False
+                HdMuxAddr = 0
+                prWrRdMode = 0
 
                 Dim SelectedBoard As Short = qst.Mux6x.SelectBoard(True)
 
