@@ -817,7 +817,7 @@ Public Class cls12xConstant
                     qst.Barx2G3Parameters.AuxBias(CType(6, eDACCHAN)) = 0 'ch2 default aux supply
                     systemghostObj.DefaultReadBiasCh1 = newbias
                 Else
-                    qst.Barx2G3Parameters.AuxBias(CType(3, eDACCHAN)) = 0 'ch2 default aux supply
+                    qst.Barx2G3Parameters.AuxBias(CType(2, eDACCHAN)) = 0 'ch2 default aux supply
                     systemghostObj.ShieldVolt(0) = newbias
                 End If
             End If
