@@ -321,6 +321,11 @@ Public Class TestModulesTests
         uc.cmdRefresh.PerformClick()
         Assert.That(Stat(Grid(uc), "1.Resistance - Resistance"), [Is].EqualTo("62.5"))
         Assert.That(boxes.Texts, [Is].Empty)
+        ' an included test that throws while it runs (the simulated module without its result set) is reported for each head
+        Test("12xSim.1").colResults.Clear()
+        p.TestsAr.Add(New clsPreTest.PreTestTe With {.pTestkey = "12xSim.1"})
+        win.cmdRun.PerformClick()
+        Assert.That(boxes.Texts, Has.Count.EqualTo(2).And.All.Contains("[DoRunSingleIteration]"))
     End Sub
 
     <Test> Public Sub Temperature_BelowTheControllerMinimumSettlesAtOnceAndSwitchesTheHeaterOff()

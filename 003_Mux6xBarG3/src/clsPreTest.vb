@@ -144,8 +144,8 @@ Public Class clsPreTest
                     rslt = colResults(HeadSeq(HeadIDX).Value)
                     For EvalIndex = 0 To TestsAr.Count - 1
                         If TestsAr(EvalIndex).pEnable Then
-                            ' A test that throws is skipped for this head only and its statistics
-                            ' are not copied. The remaining tests and heads still run.
+                            ' A test that throws is reported and skipped for this head only, and its
+                            ' statistics are not copied. The remaining tests and heads still run.
                             Try
                                 With qst.QuasiParameters.TestListLegacy(TestsAr(EvalIndex).pTestkey)
                                     tID = .TestID
@@ -164,6 +164,7 @@ Public Class clsPreTest
                                     End If
                                 End With
                             Catch sbException As Exception
+                                ExceptionHandler("DoRunSingleIteration", sbException, ErrModID)
                             End Try
                         End If
                     Next
