@@ -689,7 +689,11 @@ Public Class clsPreTest
                 Dim ta As Quasi97.TestShell
                 For Wh = 0 To FailOns.Count - 1
                     CurFailOn = FailOns(Wh)
-                    ta = qst.QuasiParameters.TestListLegacy(CurFailOn.pTestkey)
+                    Try
+                        ta = qst.QuasiParameters.TestListLegacy(CurFailOn.pTestkey)
+                    Catch
+                        ta = Nothing
+                    End Try
                     ' Refreshes ID and setup from the live test, so a renamed key is stored under
                     ' its current identity. If the key is not found, the values last loaded are
                     ' written unchanged.
@@ -719,7 +723,11 @@ Public Class clsPreTest
                 Dim CurTe As PreTestTe
                 For Wh = 0 To TestsAr.Count - 1
                     CurTe = TestsAr(Wh)
-                    ta = qst.QuasiParameters.TestListLegacy(CurTe.pTestkey)
+                    Try
+                        ta = qst.QuasiParameters.TestListLegacy(CurTe.pTestkey)
+                    Catch
+                        ta = Nothing
+                    End Try
                     If Not ta Is Nothing Then
                         CurTe.pTestID = ta.TestID
                         CurTe.pSetup = ta.Setup
