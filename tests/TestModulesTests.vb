@@ -310,6 +310,11 @@ Public Class TestModulesTests
         Dim grades = p.TestOneResult(r.Results, New List(Of clsPreTest.PreTestFE) From {
             rule("Resistance.1", 0, 100, True), rule("Resistance.1", 130, 200, True), rule("Resistance.1", 130, 200, False), rule("Other.1", 0, 100, True), rule("Resistance.1", 100, 120, True)})
         Assert.That(grades.Select(Function(x) x.ResValue & x.Oper & x.Value), [Is].EqualTo({"120>100", "120<130"}))
+        ' a test with an empty user name: its copied rows are named ".<result> - <test id>"
+        host.QuasiParameters.TestListLegacy("Resistance.1").UserName = ""
+        r.AddResult2(".Resistance - Resistance", 120, 1, True)
+        Assert.That(p.TestOneResult(r.Results, New List(Of clsPreTest.PreTestFE) From {rule("Resistance.1", 0, 100, True)}).Length, [Is].EqualTo(1))
+        host.QuasiParameters.TestListLegacy("Resistance.1").UserName = "1"
         ' a run over heads 0 and 9 only: head 9 shows its own resistance
         Sql("INSERT INTO HGA_Prelifestress_Tests VALUES (1, 0, 'Resistance', 1, 1, 0)")
         For h = 1 To 11

@@ -298,7 +298,7 @@ Public Class clsPreTest
                                 ' returns Nothing and the rule is silently skipped.
                                 ResultName = ResultName & "." & RulesAr(Index).pResult & " - " & tstID
                             Else
-                                ResultName = RulesAr(Index).pResult & " - " & ResultName
+                                ResultName = "." & RulesAr(Index).pResult & " - " & tstID
                             End If
                             ' Rows.Find needs a primary key on the table. Without one it throws,
                             ' the handler returns Nothing, and TestAllResults counts that as a
