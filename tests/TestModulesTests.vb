@@ -156,6 +156,15 @@ Public Class TestModulesTests
         Assert.That(p.colResults, [Is].Empty)
         Assert.That(CType(uc.Controls.Find("grdStats", True)(0), DataGridView).DataSource, [Is].Null)
         Assert.That(boxes.Texts, [Is].Empty)
+        ' paused as a step run from another thread: after Continue the test that was current is current again
+        p.PauseOption = True
+        host.CurTestParameters = Test("12x_Constant.1")
+        Dim run As New Thread(Sub() p.RunStress())
+        run.Start()
+        Pump(Function() Not p.HeadSelectionOccured)
+        uc.cmdContinue.PerformClick()
+        Pump(Function() Not run.IsAlive)
+        Assert.That(host.CurTestParameters, [Is].SameAs(Test("12x_Constant.1")))
     End Sub
 
     <Test> Public Sub M6_TemperatureRunEndsWhenTheChamberSettlesCheckReadsHeaterOffAndTheOptionsMenu()

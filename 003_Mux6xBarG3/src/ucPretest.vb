@@ -77,7 +77,7 @@ Public Class ucPretest
     Private Sub DoneWithForm() Handles OwnerTest.DoneWithTheForm
         If Me.IsDisposed Then Return
         If Me.InvokeRequired Then
-            Me.Invoke(New MethodInvoker(AddressOf Dispose))
+            Me.Invoke(New MethodInvoker(AddressOf DoneWithForm))
             Return
         End If
         If OwnerTest.SavedCurTestKey <> "" Then
