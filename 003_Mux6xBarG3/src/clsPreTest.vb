@@ -459,11 +459,13 @@ Public Class clsPreTest
                         lastSetup = ts
                     End If
                 End While
-                If Not (testConnection.State = ConnectionState.Closed) Then
-                    testConnection.Close()
-                End If
             Catch RunTime As Exception
                 ExceptionHandler("CheckRecords ", RunTime, ErrModID)
+            Finally
+                If Not tReader Is Nothing Then tReader.Close()
+                If Not testConnection Is Nothing AndAlso Not (testConnection.State = ConnectionState.Closed) Then
+                    testConnection.Close()
+                End If
             End Try
         End If
         Return setupsInMDB
