@@ -133,6 +133,8 @@ Public Class LifecycleTests
         lc.TestsAr.Add(New Application.TestsArE With {.TestKey = "Resistance.1", .Result = "Resistance", .Plot = True})
         lc.StoreParameters()
         Dim uc = Control()
+        ' the heads run in reverse display order
+        For h = 0 To 11 : host.Host.OptionsParameters.hdSelect.Value(h, 3) = 11 - h : Next
         ' at each pause, once the grades show: the tabs open, then Continue on the control in front, which takes the passing heads
         Dim pauses As New List(Of String)
         AddHandler pre.NewInfoAvailable, Sub() After(50, Sub()
@@ -144,6 +146,7 @@ Public Class LifecycleTests
         Assert.That(host.ShownControl, [Is].SameAs(uc))
         Assert.That(host.tabTests.TabPages.Count, [Is].EqualTo(1))
         Assert.That(Column(Data("SELECT HD FROM Data_1 WHERE CYCLE=1 ORDER BY HD"), "HD"), [Is].EqualTo(Enumerable.Range(2, 7)))
+        Assert.That(Column(Data("SELECT * FROM Data_1 WHERE CYCLE=1 ORDER BY HD"), "AVG-Resistance-Resistance_1"), [Is].EqualTo(Enumerable.Range(2, 7).Select(Function(h) (40 + 2.5 * h).ToString)))
     End Sub
 
     <Test> Public Sub RemovePromotesTheChildrenInPlaceAndRenumbersTheSiblings()

@@ -1579,7 +1579,7 @@ Public Class clsLifeCycle
             Dim RunningOrderCount As Integer = RunningOrder.Count
             Dim afterotherdb As Boolean
             While ResultCounter <= RunningOrder.Count - 1
-                If ColRSLTCrossRef(ResultCounter) >= 0 And qst.OptionsParameters.hdSelect.Value(RunningOrder.Item(ResultCounter).Key, 1) Then
+                If ColRSLTCrossRef(RunningOrder.Item(ResultCounter).Key) >= 0 And qst.OptionsParameters.hdSelect.Value(RunningOrder.Item(ResultCounter).Key, 1) Then
                     AppendUserParameters("_Cycle", VirtualCycle, "T")
                     FirstResult = 0
                     ' FirstResult becomes 1 when the next head in order is also selected and only
@@ -1596,9 +1596,9 @@ Public Class clsLifeCycle
                     sw(1).Reset()
                     For MoreRes = 0 To FirstResult 'Note that MoreHdEnabled is zero-based
                         sw(MoreRes).StartTiming()
-                        If aHead = 0 Then aHead = ColRSLTCrossRef(ResultCounter + MoreRes)
+                        If aHead = 0 Then aHead = ColRSLTCrossRef(RunningOrder.Item(ResultCounter + MoreRes).Key)
                         qst.Normalization.ResetAdaptivevars()
-                        myresult = colResults(ColRSLTCrossRef(ResultCounter + MoreRes))
+                        myresult = colResults(ColRSLTCrossRef(RunningOrder.Item(ResultCounter + MoreRes).Key))
                         myresult.Results.Rows.Clear()
                         myresult.Parameters.Clear()
                         ' On the first cycle, each result gets the time-stamp column plus one
@@ -1650,7 +1650,7 @@ Public Class clsLifeCycle
                                     sw(MoreRes).StartTiming()
                                     qst.QuasiParameters.CaptureBothChannels = False
                                     If qst.QuasiParameters.CurrentHead <> RunningOrder.Item(ResultCounter + MoreRes).Key Then qst.QuasiParameters.CurrentHead = RunningOrder.Item(ResultCounter + MoreRes).Key
-                                    myresult = colResults(ColRSLTCrossRef(ResultCounter + MoreRes))
+                                    myresult = colResults(ColRSLTCrossRef(RunningOrder.Item(ResultCounter + MoreRes).Key))
                                     Dim TestIsAdaptive As Boolean = qst.Normalization.HasAdaptiveParameter(mydb.Key)
                                     ' The second head of a pair is measured in dual-channel mode,
                                     ' unless the test has an adaptive parameter, in which case it
@@ -1693,22 +1693,22 @@ Public Class clsLifeCycle
                         End If
                     Next
                     For MoreRes = 0 To FirstResult
-                        myresult = colResults(ColRSLTCrossRef(ResultCounter + MoreRes))
+                        myresult = colResults(ColRSLTCrossRef(RunningOrder.Item(ResultCounter + MoreRes).Key))
                         If qst.QuasiParameters.CurrentHead <> RunningOrder.Item(ResultCounter + MoreRes).Key Then
                             qst.QuasiParameters.CurrentHead = RunningOrder.Item(ResultCounter + MoreRes).Key
                         End If
                         testingvar += 1
                         ' The result is swapped into position 0 while AddInfo2 runs and then
                         ' swapped back, so the cross-reference indexes stay valid.
-                        SwapRows(colResults, 0, ColRSLTCrossRef(ResultCounter + MoreRes))
+                        SwapRows(colResults, 0, ColRSLTCrossRef(RunningOrder.Item(ResultCounter + MoreRes).Key))
                         myresult.AddInfo2(Me, sw(MoreRes).ElapsedTimems / 1000, qst.QuasiParameters.CurInfo)
-                        SwapRows(colResults, ColRSLTCrossRef(ResultCounter + MoreRes), 0)
+                        SwapRows(colResults, ColRSLTCrossRef(RunningOrder.Item(ResultCounter + MoreRes).Key), 0)
 
                         ' The row is built as HD, CYCLE and then one quoted value per data column,
                         ' matching the column list in DataPtrInsertString. Every data column is
                         ' Text(20), so the values are quoted, and null cells are written as '0'.
                         sbQuery = New Text.StringBuilder
-                        sbQuery.Append(ColRSLTCrossRef(ResultCounter + MoreRes).ToString & ",") 'Setting
+                        sbQuery.Append(ColRSLTCrossRef(RunningOrder.Item(ResultCounter + MoreRes).Key).ToString & ",") 'Setting
                         sbQuery.Append(VirtualCycle.ToString) 'CYCLE
                         Dim myrow As DataRow = myresult.Data.Rows(0)
                         For i = 0 To myresult.Data.Columns.Count - 1
