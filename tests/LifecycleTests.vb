@@ -108,8 +108,9 @@ Public Class LifecycleTests
 
     <Test> Public Sub HostsAbortStopsTheRunAndPutsBackHeadsAndParameters()
         lc.NodeAr.AddRange({Node("~1", "", 0, 0, value:="3"), Node("~2", "~1", 0, clsLifeCycle.LoopOptions.lUpdate, "12xSim", "RND Seed", "4"),
-                            Node("~3", "~1", 1, clsLifeCycle.LoopOptions.lRun)})
-        lc.TestsAr.Add(Rule("PartRef"))
+                            Node("~3", "~1", 1, clsLifeCycle.LoopOptions.lRun), Node("~4", "~1", 2, clsLifeCycle.LoopOptions.lUpdate, "Resistance", enabled:=False)})
+        ' every head fails PartRef's Min
+        lc.TestsAr.Add(Rule("PartRef", True, 2, 5))
         lc.StoreParameters()
         Control()
         AddHandler lc.NodeUpdated, Sub(uid, label, active) If uid = "~3" And active = TriState.False Then host.cmdAbort.PerformClick()
@@ -118,6 +119,9 @@ Public Class LifecycleTests
         Assert.That(Column(Data("SELECT CYCLE FROM Data_1"), "CYCLE").Distinct, [Is].EqualTo({0}))
         Assert.That(sim.RNDSeed, [Is].EqualTo(1))
         Assert.That(Enumerable.Range(0, 12).Where(Function(h) Not host.Host.OptionsParameters.hdSelect.Value(h, 1)), [Is].EqualTo({5}))
+        ' the failing heads are logged with their grades
+        Assert.That(host.Host.QuasiParameters.Logged.Select(Function(r) r.Grades.Count), [Is].EqualTo(Enumerable.Repeat(1, 11)))
+        Assert.That(boxes.Texts, [Is].Empty)
     End Sub
 
     <Test> Public Sub APausedPretestStepShowsItsControlBesideTheLifecycleAndGoesOnAfterContinue()

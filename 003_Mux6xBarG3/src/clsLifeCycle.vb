@@ -703,7 +703,7 @@ Public Class clsLifeCycle
                         tst = qst.QuasiParameters.TestObj(sort(imax).lTestID, sort(imax).TestSetup)
                         If lastTestID <> tst.Key Then
                             lastTestID = tst.Key
-                            DirectCast(tst.TestPtr, iStressModule).FinalCleanup()
+                            If TypeOf tst.TestPtr Is iStressModule Then DirectCast(tst.TestPtr, iStressModule).FinalCleanup()
                         End If
                     End If
                 Next
@@ -713,7 +713,7 @@ Public Class clsLifeCycle
                 ' Leaves the run flagged as stopped whether it finished, was aborted or threw an
                 ' exception.
                 qst.QuasiParameters.AbortTest = True
-                ' TestAllResults deselects failing heads during the run. This restores the
+                ' Each pass deselects the heads that failed. This restores the
                 ' selection of every head that was selected when FillColResults built the cross
                 ' reference.
                 For imax = 0 To UBound(ColRSLTCrossRef)
@@ -1027,8 +1027,9 @@ Public Class clsLifeCycle
     End Sub
 
     ''' <summary>
-    ''' A head that breaks any rule receives its grades and is deselected in hdSelect. Later
-    ''' measurement passes skip it. RunLifeStressProc reselects it when the run ends.
+    ''' A head that breaks any rule receives its grades. DoRunSingleIteration deselects it in hdSelect
+    ''' once it is logged, so later measurement passes skip it. RunLifeStressProc reselects it when
+    ''' the run ends.
     ''' </summary>
     Public Sub TestAllResults()
         Dim ResultCounter As Short
@@ -1042,7 +1043,6 @@ Public Class clsLifeCycle
                             With colResults.Item(ColRSLTCrossRef(ResultCounter))
                                 TheGrades = TestOneResult(.Data, TestsAr)
                                 If TheGrades.Length > 0 Then
-                                    qst.OptionsParameters.hdSelect.Value(ResultCounter, 1) = False
                                     .Grades.Clear()
                                     For i = 0 To UBound(TheGrades)
                                         .Grades.Add(TheGrades(i))
@@ -1747,6 +1747,10 @@ Public Class clsLifeCycle
             TestAllResults()
             ' The log header is refreshed only on the first logged cycle.
             LogResults(False, VirtualCycle < 2)
+            ' Heads that failed are deselected only now, so that they were logged with their grades.
+            For i = 0 To UBound(ColRSLTCrossRef)
+                If ColRSLTCrossRef(i) >= 0 AndAlso colResults(ColRSLTCrossRef(i)).Grades.Count > 0 Then qst.OptionsParameters.hdSelect.Value(i, 1) = False
+            Next
             If aHead > -1 Then
                 RaiseNewResultsAvailable(New Integer() {0})
             End If
