@@ -92,6 +92,11 @@ Public Class LifecycleTests
         AddNode(uc, 1, 1, "", "", 2)
         AddNode(uc, 1, 0, "", "", 2)
         Assert.That(uc.tv.Nodes(0).Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text), [Is].EqualTo({"12xSim.1", "TEST"}))
+        ' a switched-off TEST moved up to be the discrete loop's first child is passed over
+        AddNode(uc, 1, 0, "", "", 2)
+        uc.cmdUp.PerformClick() : uc.cmdUp.PerformClick()
+        uc.chkEnabled.Checked = False
+        Assert.That(lc.NodeAr.Where(Function(n) Not n.Enabled).Select(Function(n) n.SortIndex), [Is].EqualTo({0}))
         RunToEnd()
         Dim rows = Data("SELECT * FROM Data_1 ORDER BY CYCLE, HD")
         Assert.That(rows.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName), [Is].EqualTo({"HD", "CYCLE", "TimeStamp (s)", "AVG-PartRef-12xSim_1", "AVG-Elapsed time (ms)-12xSim_1"}))

@@ -56,12 +56,12 @@ Public Class clsLifeCycle
             Return (a.ParentUID.CompareTo(b.ParentUID))
         End Function
         ''' <summary>
-        ''' Returns the index of the first node whose parent is this node, whether or not it is
-        ''' enabled, or -1 when there is none.
+        ''' Returns the index of the first enabled node whose parent is this node, or -1 when there is
+        ''' none.
         ''' </summary>
         Public Shared Function xdbFirstChild(ByVal nodeAr As List(Of NodeArE), ByRef ofidx As Short) As Short
             Dim UID As String = nodeAr.Item(ofidx).UniqueID
-            Return nodeAr.FindIndex(Function(a As NodeArE) a.ParentUID = UID)
+            Return nodeAr.FindIndex(Function(a As NodeArE) a.ParentUID = UID And a.Enabled)
         End Function
         ''' <summary>
         ''' Counts only the enabled nodes in the contiguous sibling block that starts at the first
@@ -405,7 +405,7 @@ Public Class clsLifeCycle
     End Property
     ''' <summary>
     ''' Resets the counters of a node's children so that their loops restart on the next parent
-    ''' pass. Disabled children after the first are skipped, because xdbNext passes over them.
+    ''' pass. Disabled children are skipped, because xdbFirstChild and xdbNext pass over them.
     ''' </summary>
     Private Sub ResetAllchildren(ParentIDX As Short)
         Dim child As Short
