@@ -170,6 +170,14 @@ Public Class LifecycleTests
         Assert.That(boxes.Texts, [Is].Empty)
     End Sub
 
+    <Test> Public Sub AHostTestRenamedOrRemovedRetargetsOrRemovesOnlyItsOwnNodes()
+        lc.NodeAr.AddRange({Node("~1", "", 0, 0, value:="2"), Node("~2", "~1", 0, 1, "12x_Constant"), Node("~3", "~1", 1, 1), Node("~4", "~1", 2, 1, "12xSim")})
+        lc.QuasiTestsUpdated("12x_Constant.1", "12xSim.1")
+        Assert.That(lc.NodeAr.Select(Function(n) n.lTestID), [Is].EqualTo({"", "12xSim", "", "12xSim"}))
+        lc.QuasiTestsUpdated("12xSim.1", "")
+        Assert.That(lc.NodeAr.Select(Function(n) n.UniqueID), [Is].EqualTo({"~1", "~3"}))
+    End Sub
+
     <Test> Public Sub UpdateNodeParameterSetsByLabelOrPropertyAndAbortsOnAMissingOne()
         lc.NodeAr.AddRange({Node("~1", "", 0, 2, "12xSim", "RND Seed"), Node("~2", "", 1, 2, "", "CoolDownTime"), Node("~3", "", 2, 2, "12xSim", "Nope")})
         Assert.That(lc.UpdateNodeParameter(0, "4"), [Is].EqualTo("4"))

@@ -287,6 +287,8 @@ Public Class clsLifeCycle
         Try
             'if test key not exist, make it
             i = 0
+            NewTestName = qst.QuasiParameters.TestListLegacy(TestUniqueKey).TestID
+            curSetup = qst.QuasiParameters.TestListLegacy(TestUniqueKey).Setup
             For Each ts As TestsArE In TestsAr.Where(Function(tt As TestsArE) tt.TestKey = "")
                 If qst.QuasiParameters.TestObj(ts.TestID, ts.TestSetup) IsNot Nothing Then
                     ts.TestKey = qst.QuasiParameters.TestObj(ts.TestID, ts.TestSetup).Key
