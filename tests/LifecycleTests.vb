@@ -92,6 +92,9 @@ Public Class LifecycleTests
         AddNode(uc, 1, 1, "", "", 2)
         AddNode(uc, 1, 0, "", "", 2)
         Assert.That(uc.tv.Nodes(0).Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text), [Is].EqualTo({"12xSim.1", "TEST"}))
+        ' no module chosen (index -1): only the blank parameter is offered, and nothing throws
+        uc.cmbModule.SelectedIndex = -1
+        Assert.That(uc.cmbParameter.Items.Cast(Of String), [Is].EqualTo({""}))
         ' a switched-off TEST moved up to be the discrete loop's first child is passed over
         AddNode(uc, 1, 0, "", "", 2)
         uc.cmdUp.PerformClick() : uc.cmdUp.PerformClick()

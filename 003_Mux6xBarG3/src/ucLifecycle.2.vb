@@ -140,6 +140,8 @@ Partial Public Class ucLifecycle
         Catch ex As Exception
         End Try
 
+        ' With no module selected (index -1) there is no test whose parameters could be offered.
+        If cmbModule.SelectedIndex < 0 Then Exit Sub
         Dim tests As Quasi97.TestShell = qst.QuasiParameters.TestObj(StressRef(cmbModule.SelectedIndex).TestID, StressRef(cmbModule.SelectedIndex).testSetup)
         Try
             ' Exit Sub inside the Try still runs the Finally block, so UpdateItem is called even
