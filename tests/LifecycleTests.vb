@@ -112,6 +112,10 @@ Public Class LifecycleTests
         For s = 0 To 1
             Assert.That(Enumerable.Range(0, 4).Select(Function(p) chart.PeData.Y(s, p)), [Is].EqualTo(Column(head0, head0.Columns(3 + s).ColumnName).Select(Function(v) CSng(v))))
         Next
+        ' the lifecycle's own clear, without a menu refresh, empties the chart too
+        lc.ClearResults()
+        For i = 1 To 20 : System.Windows.Forms.Application.DoEvents() : Next
+        Assert.That({chart.PeData.Subsets, chart.PeData.Points}, [Is].EqualTo({1, 1}))
     End Sub
 
     <Test> Public Sub HostsAbortStopsTheRunAndPutsBackHeadsAndParameters()

@@ -159,11 +159,12 @@ Partial Public Class ucLifecycle
     End Property
 
     ''' <summary>
-    ''' BeginInvoke runs the handler on the control's UI thread and returns without waiting,
-    ''' whatever thread raised the event. A clear without a menu refresh is not forwarded.
+    ''' Every clear is forwarded; ClearResults refreshes the menu only when doRefreshMenu is True.
+    ''' On the UI thread it runs at once, so a run's clear comes before the plot set up by
+    ''' StartingTest; from another thread BeginInvoke queues it and returns without waiting.
     ''' </summary>
     Protected Overridable Sub OnResultsCleared(ByVal doRefreshMenu As Boolean) Handles OwnerTest.ResultsCleared
-        If doRefreshMenu = True Then Me.BeginInvoke(ptrClearResults, New Object() {doRefreshMenu})
+        If Me.InvokeRequired Then Me.BeginInvoke(ptrClearResults, New Object() {doRefreshMenu}) Else ClearResults(doRefreshMenu)
     End Sub
 
     Protected Overridable Sub onNewDataAvailable(ByVal ColResultsCount As Integer, ByVal colidx As Integer, ByVal DataPointNum As Integer, ByVal subsnum As Integer) Handles OwnerTest.NewDataAvailable
