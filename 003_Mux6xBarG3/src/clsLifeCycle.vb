@@ -566,9 +566,8 @@ Public Class clsLifeCycle
                             End If
                         Case LoopOptions.lSweep
                             ' The sweep list is rebuilt on every visit, and CurrentIDX indexes
-                            ' into it. This buffer holds at most 1001 values, while CalculateETA
-                            ' allows 10001.
-                            ReDim lv(1000) 'must be an even number(used in VBcode)
+                            ' into it. This buffer holds at most 10001 values, as in CalculateETA.
+                            ReDim lv(10000) 'must be an even number(used in VBcode)
                             ' LoopValue holds "start;upto;step". For example, "0;1;0.25" gives 0,
                             ' 0.25, 0.5, 0.75 and 1, which is five visits.
                             lvs = NodeAr(NodeIDx).LoopValue
@@ -614,7 +613,7 @@ Public Class clsLifeCycle
                             ' LoopValue holds the values separated by ";". For example, "1;5;2.5"
                             ' gives three visits in that order.
                             imax = 0
-                            ReDim lv(1000) 'must be an even number(used in VBcode)
+                            ReDim lv(10000) 'must be an even number(used in VBcode)
                             lvs = NodeAr(NodeIDx).LoopValue
                             Do While Len(lvs) > 0
                                 lv(imax) = Single.Parse(ParseNext(lvs, ";"))
