@@ -885,6 +885,7 @@ Public Class clsLifeCycle
                             NodeAr(NodeIDx).CurrentIDX = 1
                             If NodeArE.xdbChildren(NodeAr, NodeIDx) = 0 Then
                                 'This node has no children
+                                Multfac = Multfac * NumExecu
                                 ptIX = NodeIDx
                             Else
                                 'reset currentIDX on all children
