@@ -992,6 +992,7 @@ Public Class clsLifeCycle
                             Tparam = .colParameters.Find(Function(o As clsTestParam) o.PropName = vparameter)
                         End If
                         Tparam.Value = ValuesBeforeUpdate(imax).VOriginalValue
+                        .ValidateOption = 0
                     End With
                 End If
             Next imax
