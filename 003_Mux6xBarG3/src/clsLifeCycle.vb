@@ -352,10 +352,13 @@ Public Class clsLifeCycle
                 Next
                 For i = 0 To .Upperbound(1)
                     If .Value(i, 1) Then
+                        ' A requested header refresh goes with the first head logged.
+                        Dim hdr As Integer = If(RefreshHeader, CustomLogEnum.ForceHeader, 0)
+                        RefreshHeader = False
                         If (LastRun) Then
-                            qst.QuasiParameters.LogResultsCustom(Me, ColRSLTCrossRef(i), 0, 1, i = LastHead, &H40) 'log at the end no test
+                            qst.QuasiParameters.LogResultsCustom(Me, ColRSLTCrossRef(i), 0, 1, i = LastHead, &H40 Or hdr) 'log at the end no test
                         Else
-                            qst.QuasiParameters.LogResultsCustom(Me, ColRSLTCrossRef(i), 0, 1, i = LastHead, &H6C) 'log at the end, test only
+                            qst.QuasiParameters.LogResultsCustom(Me, ColRSLTCrossRef(i), 0, 1, i = LastHead, &H6C Or hdr) 'log at the end, test only
                         End If
                     End If
                 Next
