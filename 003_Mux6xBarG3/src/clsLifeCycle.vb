@@ -1800,9 +1800,10 @@ Public Class clsLifeCycle
                         cIdx = curset
                     End If
                 Loop
-                If myrc.State <> ConnectionState.Closed Then myrc.Close()
             Catch ex As Exception
                 ExceptionHandler("CheckRecords ", ex, ErrModID)
+            Finally
+                If myrc.State <> ConnectionState.Closed Then myrc.Close()
             End Try
         End If
         Return (Settings)
