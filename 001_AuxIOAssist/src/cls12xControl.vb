@@ -32,19 +32,19 @@ Public Class cls12xControl
   End Function
 
   Public Function GetAmbient() As Double
-    Dim myVolt As Double = 0.02, myPress As Double = 0.02, TierraAmbTemp As Double = 20, BigA As Double = 130
+    Dim myVolt As Double = 0.02, myAmbVolt As Double = 0.02, myAmbTemp As Double = 20, myTempSpan As Double = 130
     Try
       If Intrf Is Nothing Then Exit Try
       myVolt = Intrf.ReadADC(0, 1)
-      myPress = Intrf.ReadADC(2, 1)
+      myAmbVolt = Intrf.ReadADC(2, 1)
       ' Channel 2 is scaled against channel 0: 2.5 V on channel 2 with 5 V on channel 0 gives
       ' 2.5*26-30 = 35. Without an interface or with 0 V on channel 0, 20 is returned.
-      If myVolt <> 0 Then TierraAmbTemp = myPress * (BigA / myVolt) - 30
+      If myVolt <> 0 Then myAmbTemp = myAmbVolt * (myTempSpan / myVolt) - 30
     Catch ex As Exception
       ExceptionHandler(ex, ErrModId, "GetAmbient")
     End Try
 
-    Return TierraAmbTemp
+    Return myAmbTemp
   End Function
 
   Public Function GetHumidity() As Double

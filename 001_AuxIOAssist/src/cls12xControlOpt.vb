@@ -156,7 +156,7 @@ Public Class cls12xControlOpt
       Dim myStatus As Short = 0
       ' Bit 0 is set when no board answered. curIntrf is Nothing until Initialize3 runs, so
       ' reading this earlier throws.
-      If Not curIntrf.Present Then myStatus = myStatus Or 1
+      If Not curIntrf.Present Then myStatus = myStatus Or HDWOptStat.Missing
       Return myStatus
     End Get
   End Property

@@ -200,18 +200,18 @@ Public Class clsIF
         Select Case adcmode
           Case 0
             Dim idata As Byte() = New Byte(0) {}
-            SetData(CByte(150 + ADCChan), True, idata)
+            SetData(CByte(Commands.ReadADC_8bit + ADCChan), True, idata)
             Return 0.01953125F * idata(0)
           Case 1
             Dim idata As Byte() = New Byte(1) {}
-            SetData(CByte(158 + ADCChan), True, idata)
+            SetData(CByte(Commands.ReadADC_10bit + ADCChan), True, idata)
             ' Two reply bytes, high byte first, scaled by 5/1024: 0x02,0x00 is 512 and gives 2.5
             ' V. Mode 0 scales one byte by 5/256 and mode 2 scales by 5/4096, so 128 and 2048 also
             ' give 2.5 V.
             Return 0.0048828125F * ((CInt(idata(0)) << 8) + idata(1))
           Case 2
             Dim idata As Byte() = New Byte(1) {}
-            SetData(CByte(199 + ADCChan), True, idata)
+            SetData(CByte(Commands.ReadADC_12bit + ADCChan), True, idata)
             Return 0.001220703125F * ((CInt(idata(0)) << 8) + idata(1))
         End Select
       Catch : Finally : End Try
@@ -220,14 +220,13 @@ Public Class clsIF
   End Function
 
   Public Function SetRelay(ByRef relnum As Short, ByRef setON As Boolean) As Short 'Short = 0 when successful
-    Dim ChkSum As Short
     Dim Data As Byte() = New Byte(0) {}
 
     Try
       If setON Then
-        SetData(CByte(8 + relnum), True, Data)
+        SetData(CByte(Commands.RelON + relnum), True, Data)
       Else
-        SetData(CByte(0 + relnum), True, Data)
+        SetData(CByte(Commands.RelOff + relnum), True, Data)
       End If
     Catch : Finally
     End Try
@@ -237,7 +236,7 @@ Public Class clsIF
 
   Public Function GetRelay(ByRef relnum As Short) As Short
     Dim Data As Byte() = New Byte(0) {}
-    SetData(CByte(16 + relnum), True, Data)
+    SetData(CByte(Commands.RelStatus + relnum), True, Data)
     Return Data(0)
   End Function
 
@@ -253,7 +252,7 @@ Public Class clsIF
   Public Sub SetData(ByVal cmdint As Commands, ByVal NewCommand As Boolean, ByVal RetAr() As Byte)
     Dim repeat As Boolean
     Dim i As Integer
-    Dim keepTrying As Boolean
+    Dim retried As Boolean
     Dim rv As Integer
 
     ' When the board is not marked present this returns without sending anything, so reply arrays
@@ -262,7 +261,7 @@ Public Class clsIF
 
     SyncLock HardwareBusy
 
-      keepTrying = False
+      retried = False
 
       Do
         repeat = False
@@ -270,7 +269,7 @@ Public Class clsIF
         ' this command.
         myRs232.DiscardInBuffer()
         If NewCommand Then
-          myRs232.Write(New Byte() {&HFE}, 0, 1)
+          myRs232.Write(New Byte() {Commands.CommandMode}, 0, 1)
         End If
         myRs232.Write(New Byte() {cmdint}, 0, 1)
 
@@ -280,12 +279,12 @@ Public Class clsIF
             If rv >= 0 And rv <= 2 ^ 8 - 1 Then
               RetAr(i) = rv
             Else
-              ' Only one resend is allowed per call because keepTrying stays set across loop
+              ' Only one resend is allowed per call because retried stays set across loop
               ' passes; a second bad byte throws. A read timeout throws TimeoutException from
               ' ReadByte and is not retried.
-              If keepTrying = False Then
+              If retried = False Then
                 repeat = True 'retry!
-                keepTrying = True
+                retried = True
                 Exit For
               Else
                 Throw New Exception("Unexpected end of stream or wrong data")
@@ -303,7 +302,7 @@ Public Class clsIF
     For i = 1 To 3
       For j = 7 To 1 Step -1
         BaudSet(j)
-        myRs232.Write(New Byte() {&HFE}, 0, 1)
+        myRs232.Write(New Byte() {Commands.CommandMode}, 0, 1)
         myRs232.Write(New Byte() {&H21}, 0, 1)
         ' Stops at the first rate answering 0x55 and leaves that rate set; with no answer the port
         ' ends at 2400 baud. The port must already be open or Write throws.

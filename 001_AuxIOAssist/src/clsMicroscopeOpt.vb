@@ -47,8 +47,7 @@ Public Class clsMicroscopeOpt
     Public Function GetUserControlClass() As String
         'Return name of control class and place in SmartControl panel
         'Optional method
-        Dim retval As String = ""
-        GetUserControlClass = retval
+        GetUserControlClass = ""
     End Function
 
     Public Sub ShowDiagnostics()
@@ -85,19 +84,19 @@ Public Class clsMicroscopeOpt
             'this property must return number of events optical microscope and
             'other potential uses
             'needs to be supported
-            EventInterests = 4
+            EventInterests = eEventInt.eStartStop
         End Get
     End Property
 
     Public Sub UpdateUserFeedback(ByRef lastUserFeeback As String, ByRef prg As Single)
-        Dim lastNotifier As Object
+        Dim n As Object
         ' One Try covers the whole loop, so if one listener throws, the listeners after it miss
         ' that update.
         Try
             'Update all "listeners" of events for multicast functionality
-            For Each lastNotifier In Notifier
-                lastNotifier.Message = lastUserFeeback
-                lastNotifier.Progress = prg
+            For Each n In Notifier
+                n.Message = lastUserFeeback
+                n.Progress = prg
             Next
         Catch Except As Exception
             ExceptionHandler(Except, ErrModId, "UpdateUserFeedback")
@@ -152,7 +151,7 @@ Public Class clsMicroscopeOpt
             'htStarted 2 = first half of instrument control (i.e. Initialization) complete
             Dim Sv As Short
             ' Only bit 1 is ever set here, so Status is always 0 or 1.
-            If Not (curIntrf.Present) Then Sv = Sv Or 1
+            If Not (curIntrf.Present) Then Sv = Sv Or HDWOptStat.Missing
             Status = Sv
         End Get
     End Property

@@ -68,12 +68,9 @@ Friend Class frmDiag
     Private Sub cmdReadDesc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdReadDesc.Click
         If DeviceObj Is Nothing Then Exit Sub
 
-        Dim temp As String
-        temp = DeviceObj.GetDeviceDesc
-
         Dim part() As String
         ' Needs at least five ';' fields, in the order ID1, ID2, YEAR, VERSION, device number.
-        part = temp.Split(";")
+        part = DeviceObj.GetDeviceDesc.Split(";")
         Me.DID(0).Text = part(0)
         Me.DID(1).Text = part(1)
         Me.DID(2).Text = part(2)
