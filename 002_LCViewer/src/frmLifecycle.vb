@@ -328,7 +328,7 @@ Friend Class frmLifecycle
         Dim ActiveSubsIdx As Short
         Dim CurrentSubsIdx As Short
         Dim TotalCount As Long
-        Dim tmr(10) As Single
+        Dim ScaleFactor(10) As Single
         Dim SubsIdcs(255) As Short
         Dim XAxisIdx As Integer
 
@@ -346,7 +346,6 @@ Friend Class frmLifecycle
             Dim ldata As OleDb.OleDbDataAdapter
             Dim SQL As String
             Dim RowCount As Short
-            Dim TotalSubsets As Integer
             dbPTR.Open()
 
             With grfData
@@ -364,7 +363,6 @@ Friend Class frmLifecycle
                     ldata.Fill(RawData)
                     ' More than 32767 rows overflow CShort and end up in the Catch below.
                     RowCount = CShort(RawData.Rows.Count)
-                    TotalSubsets = .PeData.Subsets
 
                     ' Leaving here still runs the Finally that closes the connection. The chart
                     ' and raw grid keep their previous contents.
@@ -379,9 +377,9 @@ Friend Class frmLifecycle
                             If dtCols(CurrentSubsIdx).PlotPercent Then
                                 ' A factor of 0 marks percent mode and is replaced by the first
                                 ' usable value below. A factor of 1 plots raw values.
-                                tmr(ActiveSubsIdx) = 0
+                                ScaleFactor(ActiveSubsIdx) = 0
                             Else
-                                tmr(ActiveSubsIdx) = 1
+                                ScaleFactor(ActiveSubsIdx) = 1
                             End If
                             SubsIdcs(ActiveSubsIdx) = CShort(RawData.Columns.IndexOf(dtCols(CurrentSubsIdx).RSName))
                             ActiveSubsIdx = ActiveSubsIdx + 1
@@ -410,15 +408,15 @@ Friend Class frmLifecycle
                             ' Non-numeric cells such as nulls get the null Y value and cannot fix
                             ' the percent factor.
                             If IsNumeric(row(SubsIdcs(SubsetCounter))) Then
-                                If tmr(SubsetCounter) = 0.0 Then
+                                If ScaleFactor(SubsetCounter) = 0.0 Then
                                     ' In percent mode the first nonzero numeric value sets the
                                     ' scale to 100 divided by it, so every point is a percent of
                                     ' that first reading. A first value of 2.5 gives a factor of
                                     ' 40, and a later 2.0 plots as 80.
-                                    If Val(row(CType((SubsIdcs(SubsetCounter)), Integer))) <> 0 Then tmr(SubsetCounter) = CType(100 / Val(row(CType((SubsIdcs(SubsetCounter)), Integer))), Single)
+                                    If Val(row(SubsIdcs(SubsetCounter))) <> 0 Then ScaleFactor(SubsetCounter) = CType(100 / Val(row(SubsIdcs(SubsetCounter))), Single)
                                 End If
 
-                                .PeData.Y(SubsetCounter, PointCounter) = CType((Val(row(CType((SubsIdcs(SubsetCounter)), Integer))) * (tmr(SubsetCounter))), Single)
+                                .PeData.Y(SubsetCounter, PointCounter) = CType((Val(row(SubsIdcs(SubsetCounter))) * (ScaleFactor(SubsetCounter))), Single)
                             Else
                                 .PeData.Y(SubsetCounter, PointCounter) = CType(.PeData.NullDataValue, Single)
                             End If
@@ -429,7 +427,7 @@ Friend Class frmLifecycle
                 End If
                 .PeGrid.LineControl = Enums.GridLineControl.YAxis
 
-                .PeGrid.Option.MultiAxesSeparators = Enums.MultiAxesSeparators.ThinPlusTabs
+                .PeGrid.Option.MultiAxesSeparators = Enums.MultiAxesSeparators.ThinPlusTick
 
                 .PeData.ScaleForXData = 0
                 ' Reapplies the per-axis layout for the subsets actually loaded, which may differ
@@ -440,7 +438,7 @@ Friend Class frmLifecycle
                     .PeData.ScaleForYData = 0
                     .PeGrid.MultiAxesProportions(SubsetCounter) = 1.0F / ActiveSubsIdx
                     .PePlot.Method = Enums.SGraphPlottingMethod.Line
-                    .PeGrid.Option.MultiAxesSeparators = Enums.MultiAxesSeparators.ThinPlusTabs
+                    .PeGrid.Option.MultiAxesSeparators = Enums.MultiAxesSeparators.ThinPlusTick
                 Next
 
                 .PeFunction.ReinitializeResetImage()
