@@ -83,14 +83,9 @@ Public Class Sim12x
     Public Property RNDSeed As Single = 1
 
 End Class
-#Region "Big Re-Umane"
-#If True Then
-
     Interface iStressModule
         Property StartDate As Date
         Function RunStress(Optional ByRef doPartial As Short = 0) As Single
         ReadOnly Property ExpectedExecutionTime As Single
         Sub FinalCleanup()
     End Interface
-#End If
-#End Region

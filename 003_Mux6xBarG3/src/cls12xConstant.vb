@@ -26,7 +26,7 @@ Public Class cls12xConstant
         mV
         mW
     End Enum
-    Public Event UpdateElapsedTime(ByVal p1 As String)
+    Public Event UpdateElapsedTime(ByVal ElapsedTime As String)
 
     Private _StartDate As Date               'date that stress was started
     Public Property StartDate() As Date Implements iStressModule.StartDate
@@ -540,7 +540,7 @@ Public Class cls12xConstant
                 Next j
 
                 'head select modes
-                qst.Mux6x.SetRegBits(90, &H3F00, prWrRdMode << 8)
+                qst.Mux6x.SetRegBits(REGS.INT6xTESTENABLE, REGBITS.int6xTESTEN_RW, prWrRdMode << 8)
 
                 ' With a WriteFrequency of 0 the synthesizer frequency is left unchanged and the
                 ' oscillator stays off.
@@ -553,9 +553,9 @@ Public Class cls12xConstant
                     qst.QSTHardware.SetField(qst.QSTHardware.FieldChannel, MagneticField)
                 End If
 
-                Dim FieldIOGetFieldChannel As Single
+                Dim MeasuredField As Single
                 ' The field read back here is recorded in the results, not the set value.
-                FieldIOGetFieldChannel = qst.QSTHardware.GetField(qst.QSTHardware.FieldChannel)
+                MeasuredField = qst.QSTHardware.GetField(qst.QSTHardware.FieldChannel)
 
                 ' This visits all six boards exactly once, starting with the board after the last
                 ' write board and wrapping with Mod 6. For example, HdMuxAddr = 3 gives i = 4..9,
@@ -599,8 +599,8 @@ Public Class cls12xConstant
                         AllResults(BackHd).AddResult2(myNV.RBias, objSystemGhost(BoardNum).DefaultReadBiasCh1.ToString("F4"), 1, False)
                         AllResults(FrontHd).AddResult2(myNV.AuxBias, objSystemGhost(BoardNum).AuxBias(1).ToString("F4"), 1, False)
                         AllResults(BackHd).AddResult2(myNV.AuxBias, objSystemGhost(BoardNum).AuxBias(0).ToString("F4"), 1, False)
-                        AllResults(FrontHd).AddResult2(myNV.MagField, FieldIOGetFieldChannel.ToString("F4"), 1, False)
-                        AllResults(BackHd).AddResult2(myNV.MagField, FieldIOGetFieldChannel.ToString("F4"), 1, False)
+                        AllResults(FrontHd).AddResult2(myNV.MagField, MeasuredField.ToString("F4"), 1, False)
+                        AllResults(BackHd).AddResult2(myNV.MagField, MeasuredField.ToString("F4"), 1, False)
                     End If
                     qst.CurPreampParameters.RaisePreampEvent("IdleHeadSelectON")
                 Next i
@@ -798,7 +798,7 @@ Public Class cls12xConstant
             If NeedsBiasAdjust(j, False) Then
                 newbias = FindBias(1, AuxBiasPercent / 100 * mvarauxbias(j, 0), AuxUnit(j), "AUX", j)
                 mvarauxbias(j, 1) = newbias / (AuxBiasPercent / 100) 'used when reading
-                qst.Barx2G3Parameters.AuxBias(CType(1, eDACCHAN)) = 0 'ch2 default aux supply
+                qst.Barx2G3Parameters.AuxBias(eDACCHAN.Ch2Aux) = 0 'ch2 default aux supply
                 systemghostObj.AuxBias(1) = newbias 'in the aux supply mode set the aux current
             End If
 
@@ -824,7 +824,7 @@ Public Class cls12xConstant
             If NeedsBiasAdjust(j, False) Then
                 newbias = FindBias(0, AuxBiasPercent / 100 * mvarauxbias(j, 0), AuxUnit(j), "AUX", j)
                 mvarauxbias(j, 1) = newbias / (AuxBiasPercent / 100) 'used when reading
-                qst.Barx2G3Parameters.AuxBias(CType(0, eDACCHAN)) = 0 'ch2 default aux supply
+                qst.Barx2G3Parameters.AuxBias(eDACCHAN.Ch1Aux) = 0 'ch2 default aux supply
                 systemghostObj.AuxBias(0) = newbias 'ch2 default aux supply
             End If
 
@@ -844,11 +844,11 @@ Public Class cls12xConstant
 
         If readnotaux Then
             'only adjust for constant V or W?
-            If Me.StressBiasON(hdnum) And Me.StressBiasUnit(hdnum) <> 0 And ReadMode() <> EAuxMode.AuxCurrent Then
+            If Me.StressBiasON(hdnum) And Me.StressBiasUnit(hdnum) <> eBiasUnits.mA And ReadMode() <> EAuxMode.AuxCurrent Then
                 NeedsBiasAdjust = True
             End If
         Else
-            If (AuxOn(hdnum)) And (AuxUnit(hdnum) <> 0) And (Me.AuxMode() <> EAuxMode.AuxCurrent) Then
+            If (AuxOn(hdnum)) And (AuxUnit(hdnum) <> eBiasUnits.mA) And (Me.AuxMode() <> EAuxMode.AuxCurrent) Then
                 NeedsBiasAdjust = True
             End If
         End If
@@ -906,17 +906,17 @@ Public Class cls12xConstant
         'set the bias on aux channel to met the required setting
         Try
 
-            If biasunit = 0 Then
+            If biasunit = eBiasUnits.mA Then
                 SetBiasLL(auxchan, Bias) 'Mode--Aux Current
             Else
                 If (auxchan \ 2) = 0 Then
-                    qst.Barx2G3Parameters.MuxAddr = 153 'write channel
+                    qst.Barx2G3Parameters.MuxAddr = MUXCOMBO.DFH4PT 'write channel
                 Else
                     qst.Barx2G3Parameters.MuxAddr = StressDeviceMuxAddr(StressOn, False)
                 End If
                 ' One DAC step: the channel full scale divided by 32768. The loop stops once a
                 ' change would be smaller than half a step.
-                irbiasgain = qst.Barx2G3Parameters.AuxBiasMaxVal(auxchan, CType(-1, EAuxMode)) / 32768.0!  'max value/fs
+                irbiasgain = qst.Barx2G3Parameters.AuxBiasMaxVal(auxchan, EAuxMode.None) / 32768.0!  'max value/fs
                 qst.Barx2G3Parameters.ResistanceGainSelect = 4
                 ' Gain 4 was just selected, so this is 5000. imbiasgain is then about 0.153 per
                 ' step, and a reading within 3 steps of the target ends the loop.
@@ -930,7 +930,7 @@ Public Class cls12xConstant
                 If elgvolt > 0 Then sign = 1 Else sign = -1 'sign of the current
 
                 MinBias = ReadBiasMin()
-                If biasunit = 1 Then 'aux voltage--keep the output voltage constant
+                If biasunit = eBiasUnits.mV Then 'aux voltage--keep the output voltage constant
                     Do
                         ' The first pass applies ReadBiasMin, even for an AUX search. Every later
                         ' pass applies the value computed in the pass before.
@@ -1036,13 +1036,13 @@ Public Class cls12xConstant
     ''' </summary>
     Private Function MaxVoltage() As Single
         Select Case qst.Barx2G3Parameters.ResistanceGainSelect
-            Case 0 'gain0--x1
+            Case eResGain.ResGain0 'gain0--x1
                 MaxVoltage = 3000
-            Case 1 'gain1--x3
+            Case eResGain.ResGain1 'gain1--x3
                 MaxVoltage = 1000
-            Case 2 'gain2--x10
+            Case eResGain.ResGain2 'gain2--x10
                 MaxVoltage = 300
-            Case 3 'gain3--x30
+            Case eResGain.ResGain3 'gain3--x30
                 MaxVoltage = 100
             Case Else 'gain4--x0.5
                 MaxVoltage = 5000
@@ -1294,19 +1294,18 @@ Public Class cls12xConstant
 
                 'Setup row of values to be stored in the table
                 myTable.Rows(0)("Setup") = Setup
-                myTable.Rows(0)("Setup") = Setup
                 myTable.Rows(0)("Interval") = _StressTime
                 myTable.Rows(0)("WriteCurrent") = mvarWriteCurrent
                 myTable.Rows(0)("WriteFreq") = mvarWriteFrequency
-                Dim TestNum As Short
+                Dim StoredReadMode As Short
                 If _StressBiasMode = EAuxMode.None Then
-                    TestNum = 0
+                    StoredReadMode = 0
                 Else
                     ' This is the inverse of the ReadMode mapping in RestoreParameters. For
                     ' example, enum value 2 is stored as 3.
-                    TestNum = CShort(_StressBiasMode) + 1
+                    StoredReadMode = CShort(_StressBiasMode) + 1
                 End If
-                myTable.Rows(0)("ReadMode") = TestNum
+                myTable.Rows(0)("ReadMode") = StoredReadMode
                 myTable.Rows(0)("AuxMode") = _AuxBiasMode
                 myTable.Rows(0)("Clamping") = mvarClampingV
                 myTable.Rows(0)("ReadBiasMin") = mvarReadBiasMin
@@ -1377,7 +1376,6 @@ Public Class cls12xConstant
         Dim ReadOnSides(1) As Boolean
         Dim HdNum As Short
         Dim BoardNum As Short
-        Dim setbias As Short
         Dim maxBiasVolts As Single
         Dim minVoltage As Single
         Dim cvratio As Single
@@ -1404,9 +1402,7 @@ Public Class cls12xConstant
         qst.Barx2G3Parameters.MuxAddr = StressDeviceMuxAddr(StressOn, False)
         qst.Barx2G3Parameters.ResistanceGainSelect = 4
 
-        setbias = 2
-        maxBiasVolts = qst.Barx2G3Parameters.AuxBiasMaxVal(setbias, CType(-1, EAuxMode))
-        Dim voltsperstep As Single = maxBiasVolts / 32768
+        maxBiasVolts = qst.Barx2G3Parameters.AuxBiasMaxVal(2, EAuxMode.None)
         minVoltage = MaxVoltage() / 32768 'no gain (gain = 4)
 
         cvratio = BiasPercent() / 100

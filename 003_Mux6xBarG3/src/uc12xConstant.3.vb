@@ -75,8 +75,8 @@ Partial Public Class uc12xConstant
         End If
     End Sub
 
-    Private Sub OwnerTest_UpdateElapsedTime(ByVal p1 As String) Handles OwnerTest.UpdateElapsedTime
-        lblElapsedTime.Text = p1
+    Private Sub OwnerTest_UpdateElapsedTime(ByVal ElapsedTime As String) Handles OwnerTest.UpdateElapsedTime
+        lblElapsedTime.Text = ElapsedTime
     End Sub
 
     Private Sub updateStressOutlabels()

@@ -66,8 +66,8 @@ Partial Public Class ucPulsedBias
     End Sub
 
     Public WithEvents OwnerTest As cls12xPulsed
-    Private Sub OwnerTest_UpdateElapsedTime(ByVal p1 As String) Handles OwnerTest.UpdateElapsedTime
-        lblElapsedTime.Text = p1
+    Private Sub OwnerTest_UpdateElapsedTime(ByVal ElapsedTime As String) Handles OwnerTest.UpdateElapsedTime
+        lblElapsedTime.Text = ElapsedTime
     End Sub
 
     Private Sub Ownertest_NewInfoAvailable() Handles OwnerTest.NewInfoAvailable
