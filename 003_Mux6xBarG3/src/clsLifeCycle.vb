@@ -183,7 +183,7 @@ Public Class clsLifeCycle
     Event TestsUpdated()
     Event StartingTest()
     Event NodeUpdated(ByVal uID As String, ByVal newLabel As String, ByVal nodeActive As TriState)
-    Event ShowTreeSpecial(ByVal p1 As Boolean)
+    Event ShowTreeSpecial(ByVal showForRun As Boolean)
     Event stoppingTest()
     Event TimerSynch(ByVal ElapsedTime As Single, ByVal CurrentWaitTime As Single, ByVal CompletionDate As Date)
     Event HeadChanged()
@@ -282,12 +282,12 @@ Public Class clsLifeCycle
 #Region "QUASI 97 - SW"
     Public Overrides Sub QuasiTestsUpdated(ByRef TestUniqueKey As String, ByRef Substitute As String)
         Dim i As Short
-        Dim NewTestName As String = ""
+        Dim curTestID As String = ""
         Dim curSetup As Short
         Try
             'if test key not exist, make it
             i = 0
-            NewTestName = qst.QuasiParameters.TestListLegacy(TestUniqueKey).TestID
+            curTestID = qst.QuasiParameters.TestListLegacy(TestUniqueKey).TestID
             curSetup = qst.QuasiParameters.TestListLegacy(TestUniqueKey).Setup
             For Each ts As TestsArE In TestsAr.Where(Function(tt As TestsArE) tt.TestKey = "")
                 If qst.QuasiParameters.TestObj(ts.TestID, ts.TestSetup) IsNot Nothing Then
@@ -311,7 +311,7 @@ Public Class clsLifeCycle
 
             i = 0
             Do While i <= NodeAr.Count - 1
-                If NodeAr(i).lTestID = NewTestName And NodeAr(i).TestSetup = curSetup Then
+                If NodeAr(i).lTestID = curTestID And NodeAr(i).TestSetup = curSetup Then
                     If Substitute = "" Then
                         NodeAr.RemoveAt(i)
                     Else
@@ -356,7 +356,7 @@ Public Class clsLifeCycle
                         Dim hdr As Integer = If(RefreshHeader, CustomLogEnum.ForceHeader, 0)
                         RefreshHeader = False
                         If (LastRun) Then
-                            qst.QuasiParameters.LogResultsCustom(Me, ColRSLTCrossRef(i), 0, 1, i = LastHead, &H40 Or hdr) 'log at the end no test
+                            qst.QuasiParameters.LogResultsCustom(Me, ColRSLTCrossRef(i), 0, 1, i = LastHead, CustomLogEnum.improductiontype Or hdr) 'log at the end no test
                         Else
                             qst.QuasiParameters.LogResultsCustom(Me, ColRSLTCrossRef(i), 0, 1, i = LastHead, &H6C Or hdr) 'log at the end, test only
                         End If
@@ -369,7 +369,6 @@ Public Class clsLifeCycle
     End Sub
     Private Sub FillColResults()
         Dim iRslt As Short
-        Dim i As Short
         Dim qCheckCnt As Short = 0
         Try
             With qst.OptionsParameters
@@ -442,8 +441,6 @@ Public Class clsLifeCycle
         Dim EndReached As Boolean
         Dim NodeIDx As Short
         Dim ParentIDx As Short
-        Dim sw As New CStopWatchMM
-        Dim sw2 As New CStopWatchMM
 
         Dim RealStresstime As Single
         Dim imax As Short
@@ -455,8 +452,8 @@ Public Class clsLifeCycle
         Dim lvs As String
         Dim CurDbl As Single
         Dim sort As New List(Of NodeArE)
-        Dim sortidx As Short
-        Dim lastTestID As String = ""
+        Dim NextIDx As Short
+        Dim lastTestKey As String = ""
 
         ' Holds the lock on qst for the entire run. Monitor locks are re-entrant, so code reached
         ' through DoEvents on this same thread is not blocked. Other threads that lock qst wait
@@ -509,10 +506,10 @@ Public Class clsLifeCycle
                             NodeAr(NodeIDx).CurrentVal = UpdateNodeParameter(NodeIDx, NodeAr(NodeIDx).LoopValue)
                             RaiseEvent NodeUpdated(NodeAr(NodeIDx).UniqueID, GenerateLabel(NodeAr(NodeIDx), True), TriState.False)
 
-                            sortidx = NodeArE.xdbNext(NodeAr, NodeIDx)
-                            If sortidx < 0 Then
-                                sortidx = NodeArE.XdbParent(NodeAr, NodeIDx)
-                                If sortidx < 0 Then EndReached = True
+                            NextIDx = NodeArE.xdbNext(NodeAr, NodeIDx)
+                            If NextIDx < 0 Then
+                                NextIDx = NodeArE.XdbParent(NodeAr, NodeIDx)
+                                If NextIDx < 0 Then EndReached = True
                             End If
                         Case LoopOptions.lRun
                             'perform function to update node NodeIDx
@@ -532,10 +529,10 @@ Public Class clsLifeCycle
 
                             RaiseEvent NodeUpdated(NodeAr(NodeIDx).UniqueID, GenerateLabel(NodeAr(NodeIDx), True), TriState.False)
                             RaiseEvent TimerSynch(RealStresstime, -1, Nothing)
-                            sortidx = NodeArE.xdbNext(NodeAr, NodeIDx)
-                            If sortidx < 0 Then
-                                sortidx = NodeArE.XdbParent(NodeAr, NodeIDx)
-                                If sortidx < 0 Then EndReached = True
+                            NextIDx = NodeArE.xdbNext(NodeAr, NodeIDx)
+                            If NextIDx < 0 Then
+                                NextIDx = NodeArE.XdbParent(NodeAr, NodeIDx)
+                                If NextIDx < 0 Then EndReached = True
                             End If
                         Case LoopOptions.lRepeat
                             maxv = NodeAr(NodeIDx).LoopValue
@@ -550,10 +547,10 @@ Public Class clsLifeCycle
                                 ' only counts up to LoopValue and then moves on.
                                 If NodeArE.xdbChildren(NodeAr, NodeIDx) = 0 Then
                                     'This node has no children
-                                    sortidx = NodeIDx
+                                    NextIDx = NodeIDx
                                 Else
                                     'reset currentIDX on all children
-                                    sortidx = NodeArE.xdbFirstChild(NodeAr, NodeIDx)
+                                    NextIDx = NodeArE.xdbFirstChild(NodeAr, NodeIDx)
                                     ' The children's counters are zeroed so that each parent pass
                                     ' restarts their loops from the first value.
                                     ResetAllchildren(NodeIDx)
@@ -561,10 +558,10 @@ Public Class clsLifeCycle
                                 RaiseEvent NodeUpdated(NodeAr(NodeIDx).UniqueID, GenerateLabel(NodeAr(NodeIDx), True), TriState.False)
                             Else
                                 RaiseEvent NodeUpdated(NodeAr(NodeIDx).UniqueID, GenerateLabel(NodeAr(NodeIDx), True), TriState.False)
-                                sortidx = NodeArE.xdbNext(NodeAr, NodeIDx)
-                                If sortidx < 0 Then
-                                    sortidx = NodeArE.XdbParent(NodeAr, NodeIDx)
-                                    If sortidx < 0 Then EndReached = True
+                                NextIDx = NodeArE.xdbNext(NodeAr, NodeIDx)
+                                If NextIDx < 0 Then
+                                    NextIDx = NodeArE.XdbParent(NodeAr, NodeIDx)
+                                    If NextIDx < 0 Then EndReached = True
                                 End If
                             End If
                         Case LoopOptions.lSweep
@@ -598,18 +595,18 @@ Public Class clsLifeCycle
 
                                 If NodeArE.xdbChildren(NodeAr, NodeIDx) = 0 Then
                                     'None
-                                    sortidx = NodeIDx
+                                    NextIDx = NodeIDx
                                 Else
-                                    sortidx = NodeArE.xdbFirstChild(NodeAr, NodeIDx)
+                                    NextIDx = NodeArE.xdbFirstChild(NodeAr, NodeIDx)
                                     ResetAllchildren(NodeIDx)
                                 End If
                                 RaiseEvent NodeUpdated(NodeAr(NodeIDx).UniqueID, GenerateLabel(NodeAr(NodeIDx), True), TriState.False)
                             Else
                                 RaiseEvent NodeUpdated(NodeAr(NodeIDx).UniqueID, GenerateLabel(NodeAr(NodeIDx), True), TriState.False)
-                                sortidx = NodeArE.xdbNext(NodeAr, NodeIDx)
-                                If sortidx < 0 Then
-                                    sortidx = NodeArE.XdbParent(NodeAr, NodeIDx)
-                                    If sortidx < 0 Then EndReached = True
+                                NextIDx = NodeArE.xdbNext(NodeAr, NodeIDx)
+                                If NextIDx < 0 Then
+                                    NextIDx = NodeArE.XdbParent(NodeAr, NodeIDx)
+                                    If NextIDx < 0 Then EndReached = True
                                 End If
                             End If
                         Case LoopOptions.lDiscrete
@@ -632,24 +629,24 @@ Public Class clsLifeCycle
 
                                 If NodeArE.xdbChildren(NodeAr, NodeIDx) = 0 Then
                                     'None
-                                    sortidx = NodeIDx
+                                    NextIDx = NodeIDx
                                 Else
-                                    sortidx = NodeArE.xdbFirstChild(NodeAr, NodeIDx)
+                                    NextIDx = NodeArE.xdbFirstChild(NodeAr, NodeIDx)
                                     ResetAllchildren(NodeIDx)
                                 End If
                                 RaiseEvent NodeUpdated(NodeAr(NodeIDx).UniqueID, GenerateLabel(NodeAr(NodeIDx), True), TriState.False)
                             Else
                                 RaiseEvent NodeUpdated(NodeAr(NodeIDx).UniqueID, GenerateLabel(NodeAr(NodeIDx), True), TriState.False)
-                                sortidx = NodeArE.xdbNext(NodeAr, NodeIDx)
-                                If sortidx < 0 Then
-                                    sortidx = NodeArE.XdbParent(NodeAr, NodeIDx)
-                                    If sortidx < 0 Then EndReached = True
+                                NextIDx = NodeArE.xdbNext(NodeAr, NodeIDx)
+                                If NextIDx < 0 Then
+                                    NextIDx = NodeArE.XdbParent(NodeAr, NodeIDx)
+                                    If NextIDx < 0 Then EndReached = True
                                 End If
                             End If
                     End Select
-                    ' sortidx is -1 only when EndReached has been set, so the loop stops before
+                    ' NextIDx is -1 only when EndReached has been set, so the loop stops before
                     ' NodeAr is indexed with it.
-                    NodeIDx = sortidx
+                    NodeIDx = NextIDx
                     ' Highlights the node that will run next. The node just handled was set back
                     ' to inactive inside its case.
                     If NodeIDx >= 0 Then RaiseEvent NodeUpdated(NodeAr(NodeIDx).UniqueID, GenerateLabel(NodeAr(NodeIDx), True), TriState.True)
@@ -695,7 +692,7 @@ Public Class clsLifeCycle
                 ' against the previous key is therefore enough for FinalCleanup to run once per
                 ' test.
                 sort.Sort(AddressOf NodeArE.sortcomp)
-                lastTestID = ""
+                lastTestKey = ""
                 For imax = 0 To sort.Count - 1
                     If sort(imax).lTestID <> "" Then
                         'For the last node iteration, do finalcleanup for all tests involved
@@ -703,10 +700,9 @@ Public Class clsLifeCycle
                         'all test tables from the node Test DBs (that is, the measurements-per-node
                         'remain stored in the DBs even after the lifecycle has been carried out.
                         'Here cleanup is done only for those tests requiring cleanupper p25
-                        Dim tst As New TestShell
-                        tst = qst.QuasiParameters.TestObj(sort(imax).lTestID, sort(imax).TestSetup)
-                        If lastTestID <> tst.Key Then
-                            lastTestID = tst.Key
+                        Dim tst As TestShell = qst.QuasiParameters.TestObj(sort(imax).lTestID, sort(imax).TestSetup)
+                        If lastTestKey <> tst.Key Then
+                            lastTestKey = tst.Key
                             If TypeOf tst.TestPtr Is iStressModule Then DirectCast(tst.TestPtr, iStressModule).FinalCleanup()
                         End If
                     End If
@@ -805,22 +801,15 @@ Public Class clsLifeCycle
     ''' </summary>
     Public Sub CalculateETA(ByRef OverallStresstime As Single, ByRef NumberofTests As Integer)
         Dim EndReached As Boolean
-        Dim ReachedEndofNodes As Boolean
         Dim NodeIDx As Short
-        Dim ParentIDx As Short
-        Dim sw As New CStopWatchMM
-        Dim sw2 As New CStopWatchMM
         Dim tobj As clsQSTTestNET
-        Dim RealStresstime As Single
         Dim imax As Short
         Dim lv() As Single
         Dim start As Single
-        Dim maxv As Single
         Dim uptoval As Single
         Dim stepv As Single
         Dim lvs As String
         Dim CurDbl As Single
-        Dim sortidx As Short
         Dim ptIX As Short
         Dim Multfac As Integer
         Dim NumExecu As Integer
@@ -867,9 +856,7 @@ Public Class clsLifeCycle
                             NumberofTests += Multfac * 1
                         Else
                             'this is a Test launch node
-                            Dim xx As TestShell = qst.QuasiParameters.TestObj(NodeAr(NodeIDx).lTestID, NodeAr(NodeIDx).TestSetup)
-
-                            CurTest = xx.TestPtr
+                            CurTest = qst.QuasiParameters.TestObj(NodeAr(NodeIDx).lTestID, NodeAr(NodeIDx).TestSetup).TestPtr
                             OverallStresstime += Multfac * CurTest.ExpectedExecutionTime
                         End If
                         ptIX = NodeArE.xdbNext(NodeAr, NodeIDx)
@@ -1071,13 +1058,11 @@ Public Class clsLifeCycle
     ''' </summary>
     Public Function TestOneResult(ByRef MeasVals As DataTable, ByRef RulesAr As List(Of TestsArE)) As TestGradeType()
         Dim rlcnt As Short
-        Dim nlg, i As Short
         Dim TheGrades As New List(Of TestGradeType)
         Dim TheGrade(2) As String
         Dim thegraderesult() As TestGradeType = Nothing
-        Dim [tO] As TestShell
+        Dim tst As TestShell
         Try
-            nlg = MeasVals.Rows.Count - 1
             For rlcnt = 0 To RulesAr.Count - 1
                 TheGrade(0) = ""
                 If RulesAr(rlcnt).Check Then
@@ -1111,9 +1096,8 @@ Public Class clsLifeCycle
                     ' Grades are labelled with the test ID and user name from the test list, so
                     ' the grade names the exact test instance.
                     If TheGrade(0) <> "" Then
-                        [tO] = qst.QuasiParameters.TestListLegacy(RulesAr(rlcnt).TestKey)
-                        Dim s As New Quasi97.TestGradeType([tO].TestID & "." & [tO].UserName, RulesAr(rlcnt).Result, ResultNet.GetStatColumnNameByIDX(CInt(RulesAr(rlcnt).Stat)), TheGrade(0), TheGrade(1), TheGrade(2))
-                        TheGrades.Add(s)
+                        tst = qst.QuasiParameters.TestListLegacy(RulesAr(rlcnt).TestKey)
+                        TheGrades.Add(New Quasi97.TestGradeType(tst.TestID & "." & tst.UserName, RulesAr(rlcnt).Result, ResultNet.GetStatColumnNameByIDX(RulesAr(rlcnt).Stat), TheGrade(0), TheGrade(1), TheGrade(2)))
                     End If
                 End If
             Next rlcnt
@@ -1130,13 +1114,12 @@ Public Class clsLifeCycle
     ''' stopping the caller.
     ''' </summary>
     Public Function GenerateLabel(ByVal LP As NodeArE, Optional ByRef includecurvalue As Boolean = False) As String
-        Dim i As TestShell
+        Dim tst As TestShell
         Dim UserName As String = ""
-        Dim Result As String = ""
         GenerateLabel = ""
         If LP.lTestID <> "" Then
-            i = qst.QuasiParameters.TestObj(LP.lTestID, LP.TestSetup)
-            If i IsNot Nothing Then UserName = "." & i.UserName
+            tst = qst.QuasiParameters.TestObj(LP.lTestID, LP.TestSetup)
+            If tst IsNot Nothing Then UserName = "." & tst.UserName
         End If
         Try
             Dim curv As String = ""
@@ -1237,26 +1220,22 @@ Public Class clsLifeCycle
     ''' </summary>
     Private Sub CopyStatistics(ByVal tTestID As String, ByVal tUserName As String, ByRef frmRslt As DataTable, ByRef toRslt As DataTable)
         Dim i As Short
-        Dim totc As Short
         Dim j As Short
-        Dim cCity As String
-        Dim newRow As System.Data.DataRow
+        Dim fromRow As System.Data.DataRow
         Try
-            totc = toRslt.Rows.Count
-            cCity = tTestID
-            Dim nlg As String = tUserName & "."
+            Dim Prefix As String = tUserName & "."
             Dim nmax As Short
             For j = 0 To frmRslt.Rows.Count - 1
-                newRow = frmRslt.Rows.Item(j)
+                fromRow = frmRslt.Rows.Item(j)
                 nmax = frmRslt.Columns.Count - 1
                 If nmax > 7 Then nmax = 7 'Restrict to tresholding range
 
-                Dim toRow As System.Data.DataRow = toRslt.Rows.Add(nlg & frmRslt.Rows.Item(j).Item(0).ToString & " - " & cCity)
+                Dim toRow As System.Data.DataRow = toRslt.Rows.Add(Prefix & frmRslt.Rows.Item(j).Item(0).ToString & " - " & tTestID)
                 For i = 1 To nmax
-                    If IsDBNull(newRow.Item(i)) Then
+                    If IsDBNull(fromRow.Item(i)) Then
                         toRow.Item(i) = ""
                     Else
-                        toRow.Item(i) = CStr(newRow.Item(i))
+                        toRow.Item(i) = CStr(fromRow.Item(i))
                     End If
                 Next
             Next
@@ -1399,9 +1378,9 @@ Public Class clsLifeCycle
             SavedStats(4) = qst.OptionsParameters.StatCod
             SavedStats(5) = qst.OptionsParameters.StatCov
 
-            Dim xx() As String = (From f As TestsArE In TestsAr Distinct Select f.TestKey).ToArray
+            Dim keyList() As String = (From f As TestsArE In TestsAr Distinct Select f.TestKey).ToArray
             ' Opens the test menus through Invoke so the call runs on the main form's thread.
-            qst.GetMainModNew.RootForm.Invoke(New clsSubModMain.dOpenTestMenus(AddressOf qst.GetMainModNew.OpenTestMenus), New Object() {xx})
+            qst.GetMainModNew.RootForm.Invoke(New clsSubModMain.dOpenTestMenus(AddressOf qst.GetMainModNew.OpenTestMenus), New Object() {keyList})
 
             StartDate = Now
             ' VirtualCycle 0 makes the first measurement pass rebuild the data columns of every
@@ -1477,7 +1456,7 @@ Public Class clsLifeCycle
                 commandSQL.Parameters.AddWithValue("Test", If(f.TestID, ""))
                 commandSQL.Parameters.AddWithValue("TestSetup", f.TestSetup)
                 commandSQL.Parameters.AddWithValue("Result", If(f.Result, ""))
-                commandSQL.Parameters.AddWithValue("Stat", CInt(f.Stat) - 1)
+                commandSQL.Parameters.AddWithValue("Stat", f.Stat - 1)
                 commandSQL.Parameters.AddWithValue("Plot", f.Plot)
                 commandSQL.Parameters.AddWithValue("FailCheck", f.Check)
                 commandSQL.Parameters.AddWithValue("Delta", f.Delta)
@@ -1530,19 +1509,15 @@ Public Class clsLifeCycle
         Dim i As Short
         Dim aHead As Short
         Dim commandSQL As System.Data.OleDb.OleDbCommand
-        Dim Cmd As String
         Dim mydb As TestShell
         Dim sw(1) As CStopWatchMM
         Dim FirstResult As Short
         Dim curpt As String
-        Dim testingvar As Short
+        Dim HeadsMeasured As Short
         Dim ResultCounter As Short
         Dim Ncol As Short
         Dim MoreRes As Short
-        Dim Tstring1, Tstring2 As String
         Dim CurStat As String
-        Dim CurStatIDX As Byte
-        Dim CurCol As Short
         Dim iCol As Integer
         Dim myresult As ResultNet
         Dim sbQuery As Text.StringBuilder
@@ -1561,7 +1536,7 @@ Public Class clsLifeCycle
             Loop
 
             If TestsAr.Count = 0 Then Exit Sub
-            testingvar = 0
+            HeadsMeasured = 0
             qst.QstStatus.TestIDPtr = TestID
             modMain.QSTStatus = "Testing"
 
@@ -1703,7 +1678,7 @@ Public Class clsLifeCycle
                         If qst.QuasiParameters.CurrentHead <> RunningOrder.Item(ResultCounter + MoreRes).Key Then
                             qst.QuasiParameters.CurrentHead = RunningOrder.Item(ResultCounter + MoreRes).Key
                         End If
-                        testingvar += 1
+                        HeadsMeasured += 1
                         ' The result is swapped into position 0 while AddInfo2 runs and then
                         ' swapped back, so the cross-reference indexes stay valid.
                         SwapRows(colResults, 0, ColRSLTCrossRef(RunningOrder.Item(ResultCounter + MoreRes).Key))
@@ -1747,7 +1722,7 @@ Public Class clsLifeCycle
             VirtualCycle += 1
             ' If no head was measured, for example because all have failed, the whole life cycle
             ' stops.
-            If testingvar = 0 Then
+            If HeadsMeasured = 0 Then
                 qst.QuasiParameters.AbortTest = True
             End If
             TestAllResults()
@@ -1776,10 +1751,9 @@ Public Class clsLifeCycle
         Dim myrc As OleDb.OleDbConnection
         Dim strMyDB As New OleDb.OleDbConnectionStringBuilder
         Dim cCmd As New OleDb.OleDbCommand
-        Dim cIdx As Integer
+        Dim lastSetup As Integer
         Dim Settings As New List(Of Short)
         Dim curset As Short
-        Dim ArrayIdx As Short = -1
         If NewDBase <> "" Then
             Try
                 myrc = New OleDb.OleDbConnection
@@ -1792,12 +1766,12 @@ Public Class clsLifeCycle
                 cCmd.Connection = myrc
                 mydrslt = cCmd.ExecuteReader()
 
-                cIdx = -1
+                lastSetup = -1
                 Do While mydrslt.Read
                     curset = mydrslt("Setup")
-                    If curset <> cIdx Then
+                    If curset <> lastSetup Then
                         Settings.Add(curset)
-                        cIdx = curset
+                        lastSetup = curset
                     End If
                 Loop
             Catch ex As Exception
@@ -1831,7 +1805,6 @@ Public Class clsLifeCycle
                 End If
             End If
             strMyDB = New OleDb.OleDbConnectionStringBuilder
-            commd = New OleDb.OleDbCommand()
             DataPTR = New OleDb.OleDbConnection
 
             strMyDB.Provider = "Microsoft.ACE.OLEDB.12.0"
@@ -1860,7 +1833,6 @@ Public Class clsLifeCycle
                 Try
                     Dim sbTable As New Text.StringBuilder
                     Dim sbInsert As New Text.StringBuilder
-                    sbTable.Clear()
                     sbInsert.Append("INSERT INTO [" & dstr & "] (HD, CYCLE")
                     sbTable.Append("[HD] Integer, ")
                     sbTable.Append("[CYCLE] Long")
@@ -1896,12 +1868,11 @@ Public Class clsLifeCycle
     ''' </summary>
     Private Sub CopyParameters(ByVal tid As String, ByVal uname As String, ByVal fromParams As List(Of KeyValuePair(Of String, Object)), ByVal toParams As List(Of KeyValuePair(Of String, Object)))
         Try
-            Dim cCity As String = tid
-            Dim nlg As String = uname & "."
+            Dim Prefix As String = uname & "."
             Dim i As Short
             Dim nKey As String
             For i = 0 To fromParams.Count - 1
-                nKey = nlg & fromParams(i).Key & " - " & cCity
+                nKey = Prefix & fromParams(i).Key & " - " & tid
                 toParams.Add(New KeyValuePair(Of String, Object)(nKey, fromParams(i).Value))
             Next i
         Catch ex As Exception
@@ -1913,12 +1884,12 @@ Public Class clsLifeCycle
     ''' Replaces every character that is not a letter, digit or underscore with "_", keeping the
     ''' length the same. For example, "Head #1" becomes "Head__1".
     ''' </summary>
-    Public Overloads Shared Function StripIllegalChars(ByVal p1 As String) As String
+    Public Overloads Shared Function StripIllegalChars(ByVal name As String) As String
         Dim sb As New Text.StringBuilder
         Dim i As Integer
-        For i = 0 To p1.Length - 1
-            If Char.IsLetterOrDigit(p1.Chars(i)) Or CStr(p1.Chars(i)) = "_" Then
-                sb.Append(p1.Chars(i))
+        For i = 0 To name.Length - 1
+            If Char.IsLetterOrDigit(name.Chars(i)) Or CStr(name.Chars(i)) = "_" Then
+                sb.Append(name.Chars(i))
             Else
                 sb.Append("_")
             End If

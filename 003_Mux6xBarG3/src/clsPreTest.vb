@@ -194,7 +194,6 @@ Public Class clsPreTest
             Dim col As Short
             Dim cnt As Short            'allows only the first 8 columns to be copied 
             Dim Idx As Short
-            Dim nName = tTestID
             Dim Prefix = tUserName & "."
             Dim newRow As DataRow
             For Idx = 0 To frmRslt.Rows.Count - 1
@@ -207,7 +206,7 @@ Public Class clsPreTest
                     ' The row name is "<user name>.<row name> - <test id>". For example, user name
                     ' "A", row "Amp" and test ID "T1" give "A.Amp - T1". TestOneResult finds rows
                     ' by this exact text, so both formats must change together.
-                    newRow = toRslt.Rows.Add(Prefix & .Item(0).ToString & " - " & nName)
+                    newRow = toRslt.Rows.Add(Prefix & .Item(0).ToString & " - " & tTestID)
                     For col = 1 To cnt
                         newRow(col) = .Item(col).ToString
                     Next
@@ -220,7 +219,7 @@ Public Class clsPreTest
     Public Sub TestAllResults(ByRef Cycle As Short)
         Try
             Dim HeadIDX As Short
-            Dim mmm As TestGradeType()
+            Dim TheGrades As TestGradeType()
             'sync HeadEnableArray with active heads table 
             While (HeadEnableArray.Count) > qst.OptionsParameters.hdSelect.Table.Rows.Count
                 HeadEnableArray.RemoveAt(HeadEnableArray.Count - 1)
@@ -231,10 +230,10 @@ Public Class clsPreTest
 
             For HeadIDX = 0 To UBound(ColRSLTCrossRef)
                 If ColRSLTCrossRef(HeadIDX) >= 0 Then
-                    mmm = TestOneResult(colResults(ColRSLTCrossRef(HeadIDX)).Results, FailOns)
+                    TheGrades = TestOneResult(colResults(ColRSLTCrossRef(HeadIDX)).Results, FailOns)
                     ' Both Nothing (no measured rows, or an error while grading) and an empty
                     ' array count as a pass.
-                    If Not mmm Is Nothing AndAlso mmm.Length > 0 Then
+                    If Not TheGrades Is Nothing AndAlso TheGrades.Length > 0 Then
                         HeadEnableArray(HeadIDX).TestOutcome = "FAIL"
                         ' Clearing the select flag takes the failed head out of the head
                         ' selection, so the next RunTest treats it as inactive.
@@ -242,8 +241,8 @@ Public Class clsPreTest
                         'put grades into result
                         With colResults(ColRSLTCrossRef(HeadIDX)).Grades
                             .Clear()
-                            For idx = 0 To UBound(mmm)
-                                .Add(mmm(idx))
+                            For idx = 0 To UBound(TheGrades)
+                                .Add(TheGrades(idx))
                             Next
                         End With
                         HeadEnableArray(HeadIDX).EnabledByFailOn = False
@@ -411,7 +410,7 @@ Public Class clsPreTest
         End Try
     End Sub
 
-    Public Function RunStress(Optional ByRef Partial_Renamed As Short = 0) As Single Implements iStressModule.RunStress
+    Public Function RunStress(Optional ByRef doPartial As Short = 0) As Single Implements iStressModule.RunStress
         If Not LastStartDate = StartDate Then
             LastStartDate = StartDate
         End If
@@ -607,9 +606,9 @@ Public Class clsPreTest
             ' again.
             SavedCurTestKey = qst.QuasiParameters.TestObj(qst.CurTestParameters).Key
             'If this is a production list - display tests being run in tests in a tab next to production info tab
-            Dim ta = (From te As PreTestTe In TestsAr Distinct Select te.pTestkey).ToArray
+            Dim keyList = (From te As PreTestTe In TestsAr Distinct Select te.pTestkey).ToArray
             ' Invoke runs OpenTestMenus on the thread that owns the main form.
-            qst.GetMainModNew.RootForm.Invoke(New clsSubModMain.dOpenTestMenus(AddressOf qst.GetMainModNew.OpenTestMenus), New Object() {ta})
+            qst.GetMainModNew.RootForm.Invoke(New clsSubModMain.dOpenTestMenus(AddressOf qst.GetMainModNew.OpenTestMenus), New Object() {keyList})
 
 
             qst.CurTestParameters = Me
@@ -712,7 +711,7 @@ Public Class clsPreTest
                     TC.Parameters.AddWithValue("@Result", If(CurFailOn.pResult, ""))
                     ' This reverses the +1 applied in RestoreParameters, so a pStat of 1 is
                     ' written as 0.
-                    TC.Parameters.AddWithValue("@Stat", CShort(CurFailOn.pStat) - 1)
+                    TC.Parameters.AddWithValue("@Stat", CurFailOn.pStat - 1)
                     TC.Parameters.AddWithValue("@FailCheck", CurFailOn.pEnable)
                     TC.Parameters.AddWithValue("@Min", CurFailOn.pMin)
                     TC.Parameters.AddWithValue("@Max", CurFailOn.pmax)
@@ -783,13 +782,11 @@ Public Class clsPreTest
         '********************************************************************************
         Dim cind As Short
         Dim tx As String
-        Dim Nname As String
 
         Try
-            Nname = tid
             Dim prefix = uname & "."
             For cind = 0 To fromParams.Count - 1
-                tx = prefix & fromParams(cind).Key & " - " & Nname
+                tx = prefix & fromParams(cind).Key & " - " & tid
                 ' Replaces any entry with the same name, so a test listed twice keeps only the
                 ' values from its last copy. toParams refers to the head's own list, so the change
                 ' lands in that result.
@@ -815,7 +812,7 @@ Public Class clsPreTest
         ''' </summary>
         Public Property pTestkey As String = ""
         Public Property pResult As String = ""
-        Public Property pStat As Result.ResultStats = CType(1, Result.ResultStats)
+        Public Property pStat As Result.ResultStats = Result.ResultStats.AVG
         Public Property pEnable As Boolean = False
         Public Property pMin As Single = 0.0F
         Public Property pmax As Single = 0.0F

@@ -106,10 +106,8 @@ Module modMain
         AppDataPath = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Northwind Instruments Co\Quasi97"
     End Sub
     Public Sub ResetSystemParameters(Optional onStart As Boolean = False)
-        Dim TmpSWatch As New CStopWatchMM
         Dim i As Short
         Dim done As Boolean = False
-        TmpSWatch.Reset()
         qst.QSTHardware.SetBias(0, 0.0#)
         qst.QSTHardware.SetBias(1, 0.0#)
         qst.CurPreampParameters.PowerDown()
@@ -153,10 +151,9 @@ Module modMain
         qst.QuasiParameters.CurrentHead = qst.QuasiParameters.CurrentHead
     End Sub
     Public Function PowerMonitor(ByRef bnum As Short) As Boolean
-        ' True means power was lost. CONFIG6xMUX (2 ^ 4 = 16, the same value as bps_PMon) is
-        ' passed as the bit argument for BiasPulseStatus, and a zero result counts as a loss.
+        ' True means power was lost: a zero power-monitor bit of BiasPulseStatus counts as a loss.
         ' The dialog result is not used, so OK and Cancel both just return True.
-        PowerMonitor = (qst.Barx2G3Parameters.GetRegBits(REGS.BiasPulseStatus, CONFIG6xMUX) = 0)
+        PowerMonitor = (qst.Barx2G3Parameters.GetRegBits(REGS.BiasPulseStatus, REGBITS.bps_PMon) = 0)
         If PowerMonitor Then
             MyMesgBox("Power loss has been detected on board #" & bnum, MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical, "2xBarG3")
         End If
@@ -334,21 +331,19 @@ Module modMain
             ' ^ binds tighter than unary minus, so this seeds the running maximum with -10000,
             ' and the next line seeds the running minimum with 10000. An empty table leaves
             ' them crossed, so the range loop below never runs and an empty list is returned.
-            Dim tmp As Short = -100 ^ 2
-            Dim tmp2 As Short = 100 ^ 2
+            Dim MaxOrder As Short = -100 ^ 2
+            Dim MinOrder As Short = 100 ^ 2
             Dim MaxIdx As Short = HeadList.Rows.Count - 1
             Dim CurIdx As Short
-            Dim NewIdx As Short
             For i = 0 To MaxIdx 'search for min-max HDDispOrder
-                If CShort(HeadList.Rows(i).Item(HDSEnum.HDDispOrder)) > tmp Then tmp = CShort(HeadList.Rows(i).Item(HDSEnum.HDDispOrder))
-                If CShort(HeadList.Rows(i).Item(HDSEnum.HDDispOrder)) < tmp2 Then tmp2 = CShort(HeadList.Rows(i).Item(HDSEnum.HDDispOrder))
+                If CShort(HeadList.Rows(i).Item(HDSEnum.HDDispOrder)) > MaxOrder Then MaxOrder = CShort(HeadList.Rows(i).Item(HDSEnum.HDDispOrder))
+                If CShort(HeadList.Rows(i).Item(HDSEnum.HDDispOrder)) < MinOrder Then MinOrder = CShort(HeadList.Rows(i).Item(HDSEnum.HDDispOrder))
             Next
-            NewIdx = 0
             ' Scans every display order from minimum to maximum and keeps the first row
             ' holding each value. Gaps are skipped, and rows with a repeated order are
             ' dropped. Each pair is (row index, display order). Example: orders 2, 0, 2 in
             ' rows 0 to 2 give (1, 0) and (0, 2). The work is rows times (max - min + 1).
-            For i = tmp2 To tmp 'in ascending order
+            For i = MinOrder To MaxOrder 'in ascending order
                 CurIdx = -1
                 For j = 0 To HeadList.Rows.Count - 1
                     If CShort(HeadList.Rows(j).Item(HDSEnum.HDDispOrder)) = i Then
@@ -357,7 +352,6 @@ Module modMain
                 Next
                 If CurIdx >= 0 Then
                     RetList.Add(New KeyValuePair(Of Short, Short)(CurIdx, i))
-                    NewIdx += 1
                 End If
             Next
             Return RetList
@@ -413,9 +407,9 @@ Module modMain
         Try
             ' dt needs columns "D" (shown text) and "V" (test key). Lifecycle and production
             ' entries never appear, and a TFilter other than 0 to 2 adds no rows.
-            For Each kvp As TestShell In qst.QuasiParameters.TestListLegacy.Values
+            For Each tst As TestShell In qst.QuasiParameters.TestListLegacy.Values
                 Dim DataRW As DataRow
-                Select Case kvp.TestID
+                Select Case tst.TestID
                     Case "HGA Lifecycle", "Production"
                         Continue For
                     Case Else
@@ -424,28 +418,28 @@ Module modMain
                                 ' Filter 0 also requires Setup above 0. Filters 1 and 2 split
                                 ' tests by whether the pointer implements iStressModule and
                                 ' ignore Setup.
-                                If kvp.TestPtr IsNot Nothing And kvp.Setup > 0 Then
+                                If tst.TestPtr IsNot Nothing And tst.Setup > 0 Then
                                     DataRW = dt.NewRow
-                                    DataRW.Item("D") = kvp.TestID & "." & kvp.UserName
-                                    DataRW.Item("V") = kvp.Key
+                                    DataRW.Item("D") = tst.TestID & "." & tst.UserName
+                                    DataRW.Item("V") = tst.Key
                                     dt.Rows.Add(DataRW)
                                 End If
                             Case 1 'HGA Tests
-                                If kvp.TestPtr IsNot Nothing Then
-                                    If TypeOf kvp.TestPtr Is iStressModule Then
+                                If tst.TestPtr IsNot Nothing Then
+                                    If TypeOf tst.TestPtr Is iStressModule Then
                                         DataRW = dt.NewRow
-                                        DataRW.Item("D") = kvp.TestID & "." & kvp.UserName
-                                        DataRW.Item("V") = kvp.Key
+                                        DataRW.Item("D") = tst.TestID & "." & tst.UserName
+                                        DataRW.Item("V") = tst.Key
                                         dt.Rows.Add(DataRW)
                                     End If
                                 End If
                             Case 2  'Basic READ/WRITE/Dynamic
-                                If kvp.TestPtr IsNot Nothing Then
-                                    If TypeOf kvp.TestPtr Is iStressModule Then
+                                If tst.TestPtr IsNot Nothing Then
+                                    If TypeOf tst.TestPtr Is iStressModule Then
                                     Else
                                         DataRW = dt.NewRow
-                                        DataRW.Item("D") = kvp.TestID & "." & kvp.UserName
-                                        DataRW.Item("V") = kvp.Key
+                                        DataRW.Item("D") = tst.TestID & "." & tst.UserName
+                                        DataRW.Item("V") = tst.Key
                                         dt.Rows.Add(DataRW)
                                     End If
                                 End If
@@ -533,7 +527,7 @@ Module modMain
                 ValidateErrStr = label & ": value out of range: " & Min & " <= " & item & " >= " & max
             End If
 
-            If Val(item) < Min Or Val(item) > max Then
+            If item < Min Or item > max Then
                 ' Only enormal reports the error and returns False. eQuiet clamps item in
                 ' place to the nearer limit and returns True. eSkip returns True with the
                 ' value left out of range.
@@ -542,10 +536,10 @@ Module modMain
                         ValidateItem = False
                         MyMesgBox(ValidateErrStr, MsgBoxStyle.SystemModal, My.Application.Info.Title)
                     Case ValidateOptions.eQuiet
-                        If Val(item) < Val(Min) Then
+                        If item < Min Then
                             item = Min
                         End If
-                        If Val(item) > Val(max) Then
+                        If item > max Then
                             item = max
                         End If
                         ValidateItem = True
@@ -596,7 +590,7 @@ Module modMain
                 Return IIf(for2pt, 127, 102)
             Case cls2xBarG3.eELGPins.WRTG
                 Return IIf(for2pt, MUXCOMBO.iso, 152)
-            Case CType(3, cls2xBarG3.eELGPins)
+            Case cls2xBarG3.eELGPins.Read
                 Return IIf(for2pt, 231, MUXCOMBO.rddown)
             Case Else
                 Return 0
