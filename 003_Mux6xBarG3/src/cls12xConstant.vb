@@ -428,8 +428,8 @@ Public Class cls12xConstant
                         ' j*2+1 is the back head and is driven through Ch1. For this reason the
                         ' front head uses index 1 of ShieldVolt and AuxBias, and the back head
                         ' uses index 0.
-                        ReadOnSides(0) = qst.OptionsParameters.hdSelect.Value(j * 2, 1)
-                        ReadOnSides(1) = qst.OptionsParameters.hdSelect.Value(j * 2 + 1, 1)
+                        ReadOnSides(0) = qst.OptionsParameters.hdSelect.Value(j * 2, HDSEnum.HDEnab)
+                        ReadOnSides(1) = qst.OptionsParameters.hdSelect.Value(j * 2 + 1, HDSEnum.HDEnab)
 
                         'Clear all results
                         AllResults(j * 2).Results.Rows.Clear()
@@ -1392,11 +1392,11 @@ Public Class cls12xConstant
         Dim HdCount As Integer = qst.OptionsParameters.hdSelect.Count(1)
         For i As Short = 1 To HdCount
             HdNum = (LastReadjustStressHd + i) Mod HdCount
-            If qst.OptionsParameters.hdSelect.Value(HdNum, 1) Then Exit For 'look for an enabled head
+            If qst.OptionsParameters.hdSelect.Value(HdNum, HDSEnum.HDEnab) Then Exit For 'look for an enabled head
         Next
         BoardNum = HdNum >> 1
-        ReadOnSides(0) = qst.OptionsParameters.hdSelect.Value(BoardNum * 2, 1)
-        ReadOnSides(1) = qst.OptionsParameters.hdSelect.Value(BoardNum * 2 + 1, 1)
+        ReadOnSides(0) = qst.OptionsParameters.hdSelect.Value(BoardNum * 2, HDSEnum.HDEnab)
+        ReadOnSides(1) = qst.OptionsParameters.hdSelect.Value(BoardNum * 2 + 1, HDSEnum.HDEnab)
         qst.Mux6x.SelectBoard(True) = BoardNum
 
         qst.Barx2G3Parameters.MuxAddr = StressDeviceMuxAddr(StressOn, False)

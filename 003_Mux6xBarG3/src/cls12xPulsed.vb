@@ -248,8 +248,8 @@ Public Class cls12xPulsed
                     If BoardPresent(curslot) Then
                         ' Each slot carries heads 2 * slot and 2 * slot + 1; the even head is
                         ' driven on Ch2 and the odd head on Ch1, here and in AdjustVariableBias.
-                        oneOn(0) = CBool(qst.OptionsParameters.hdSelect.Value((curslot * 2), 1))
-                        oneOn(1) = CBool(qst.OptionsParameters.hdSelect.Value((curslot * 2) + 1, 1))
+                        oneOn(0) = CBool(qst.OptionsParameters.hdSelect.Value((curslot * 2), HDSEnum.HDEnab))
+                        oneOn(1) = CBool(qst.OptionsParameters.hdSelect.Value((curslot * 2) + 1, HDSEnum.HDEnab))
 
                         AllResults(curslot * 2).Results.Rows.Clear()
                         AllResults((1 + curslot * 2)).Results.Rows.Clear()

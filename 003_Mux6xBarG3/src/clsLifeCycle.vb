@@ -221,7 +221,7 @@ Public Class clsLifeCycle
     ''' </summary>
     Public Function HeadEnabled(ByRef RsltIDX As Short) As Boolean
         Try
-            HeadEnabled = qst.OptionsParameters.hdSelect.Value(RsltIDX - 1, 1)
+            HeadEnabled = qst.OptionsParameters.hdSelect.Value(RsltIDX - 1, HDSEnum.HDEnab)
         Catch ex As Exception
             HeadEnabled = False
             ExceptionHandler("HeadEnabled", ex, ErrModID)
@@ -345,13 +345,13 @@ Public Class clsLifeCycle
             ' keeps colResults.Count, and no call is made.
             With qst.OptionsParameters.hdSelect
                 For i = .Upperbound(1) To 0 Step -1
-                    If .Value(i, 1) Then
+                    If .Value(i, HDSEnum.HDEnab) Then
                         LastHead = i
                         Exit For
                     End If
                 Next
                 For i = 0 To .Upperbound(1)
-                    If .Value(i, 1) Then
+                    If .Value(i, HDSEnum.HDEnab) Then
                         ' A requested header refresh goes with the first head logged.
                         Dim hdr As Integer = If(RefreshHeader, CustomLogEnum.ForceHeader, 0)
                         RefreshHeader = False
@@ -378,7 +378,7 @@ Public Class clsLifeCycle
                 For iRslt = 0 To .hdSelect.Upperbound(1)
                     Dim newres As New ResultNet
                     newres.Grades.Clear()
-                    If .hdSelect.Value(iRslt, 1) Then
+                    If .hdSelect.Value(iRslt, HDSEnum.HDEnab) Then
                         colResults.Add(newres)
                         ColRSLTCrossRef(iRslt) = qCheckCnt
                         ' Board selection and bias are set only on even head indexes before
@@ -718,7 +718,7 @@ Public Class clsLifeCycle
                 ' reference.
                 For imax = 0 To UBound(ColRSLTCrossRef)
                     If ColRSLTCrossRef(imax) >= 0 Then
-                        qst.OptionsParameters.hdSelect.Value(imax, 1) = True
+                        qst.OptionsParameters.hdSelect.Value(imax, HDSEnum.HDEnab) = True
                     End If
                 Next
                 RaiseEvent ShowTreeSpecial(False)
@@ -1032,7 +1032,7 @@ Public Class clsLifeCycle
             With qst.OptionsParameters
                 For ResultCounter = 0 To UBound(ColRSLTCrossRef)
                     If ColRSLTCrossRef(ResultCounter) >= 0 Then
-                        If .hdSelect.Value(ResultCounter, 1) Then
+                        If .hdSelect.Value(ResultCounter, HDSEnum.HDEnab) Then
                             With colResults.Item(ColRSLTCrossRef(ResultCounter))
                                 TheGrades = TestOneResult(.Data, TestsAr)
                                 If TheGrades.Length > 0 Then
@@ -1560,15 +1560,15 @@ Public Class clsLifeCycle
             Dim RunningOrderCount As Integer = RunningOrder.Count
             Dim afterotherdb As Boolean
             While ResultCounter <= RunningOrder.Count - 1
-                If ColRSLTCrossRef(RunningOrder.Item(ResultCounter).Key) >= 0 And qst.OptionsParameters.hdSelect.Value(RunningOrder.Item(ResultCounter).Key, 1) Then
+                If ColRSLTCrossRef(RunningOrder.Item(ResultCounter).Key) >= 0 And qst.OptionsParameters.hdSelect.Value(RunningOrder.Item(ResultCounter).Key, HDSEnum.HDEnab) Then
                     AppendUserParameters("_Cycle", VirtualCycle, "T")
                     FirstResult = 0
                     ' FirstResult becomes 1 when the next head in order is also selected and only
-                    ' that next head has column 4 set. The two heads are then measured in one
+                    ' that next head has HDDualChanCapable set. The two heads are then measured in one
                     ' step, and ResultCounter advances by 2.
                     If ResultCounter < RunningOrder.Count - 1 Then
-                        If qst.OptionsParameters.hdSelect.Value(RunningOrder.Item(ResultCounter + 1).Key, 1) Then
-                            If (Not qst.OptionsParameters.hdSelect.Value(RunningOrder.Item(ResultCounter).Key, 4)) And (qst.OptionsParameters.hdSelect.Value(RunningOrder.Item(ResultCounter + 1).Key, 4)) Then
+                        If qst.OptionsParameters.hdSelect.Value(RunningOrder.Item(ResultCounter + 1).Key, HDSEnum.HDEnab) Then
+                            If (Not qst.OptionsParameters.hdSelect.Value(RunningOrder.Item(ResultCounter).Key, HDSEnum.HDDualChanCapable)) And (qst.OptionsParameters.hdSelect.Value(RunningOrder.Item(ResultCounter + 1).Key, HDSEnum.HDDualChanCapable)) Then
                                 FirstResult = 1
                             End If
                         End If
@@ -1730,7 +1730,7 @@ Public Class clsLifeCycle
             LogResults(False, VirtualCycle < 2)
             ' Heads that failed are deselected only now, so that they were logged with their grades.
             For i = 0 To UBound(ColRSLTCrossRef)
-                If ColRSLTCrossRef(i) >= 0 AndAlso colResults(ColRSLTCrossRef(i)).Grades.Count > 0 Then qst.OptionsParameters.hdSelect.Value(i, 1) = False
+                If ColRSLTCrossRef(i) >= 0 AndAlso colResults(ColRSLTCrossRef(i)).Grades.Count > 0 Then qst.OptionsParameters.hdSelect.Value(i, HDSEnum.HDEnab) = False
             Next
             If aHead > -1 Then
                 RaiseNewResultsAvailable(New Integer() {0})

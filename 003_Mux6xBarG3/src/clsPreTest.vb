@@ -237,7 +237,7 @@ Public Class clsPreTest
                         HeadEnableArray(HeadIDX).TestOutcome = "FAIL"
                         ' Clearing the select flag takes the failed head out of the head
                         ' selection, so the next RunTest treats it as inactive.
-                        qst.OptionsParameters.hdSelect.Value(HeadIDX, 1) = False
+                        qst.OptionsParameters.hdSelect.Value(HeadIDX, HDSEnum.HDEnab) = False
                         'put grades into result
                         With colResults(ColRSLTCrossRef(HeadIDX)).Grades
                             .Clear()
@@ -261,8 +261,8 @@ Public Class clsPreTest
             ' This loop must run after the grading loop. EnabByUser is read back from the
             ' selection, so a head failed above already shows False here.
             For HeadIDX = 0 To HeadEnableArray.Count - 1
-                HeadEnableArray(HeadIDX).HeadName = qst.OptionsParameters.hdSelect.Value(HeadIDX, 2)
-                HeadEnableArray(HeadIDX).EnabByUser = qst.OptionsParameters.hdSelect.Value(HeadIDX, 1)
+                HeadEnableArray(HeadIDX).HeadName = qst.OptionsParameters.hdSelect.Value(HeadIDX, HDSEnum.HDLabel)
+                HeadEnableArray(HeadIDX).EnabByUser = qst.OptionsParameters.hdSelect.Value(HeadIDX, HDSEnum.HDEnab)
             Next HeadIDX
 
         Catch RunTime As Exception
@@ -622,7 +622,7 @@ Public Class clsPreTest
             ReDim ColRSLTCrossRef(qst.OptionsParameters.hdSelect.Upperbound(1))
             colResults.Clear()
             For HeadLoop = 0 To qst.SystemParameters.NumberOfHeads - 1
-                If CBool(qst.OptionsParameters.hdSelect.Value(HeadLoop, 1)) Then
+                If CBool(qst.OptionsParameters.hdSelect.Value(HeadLoop, HDSEnum.HDEnab)) Then
                     ' Every entry is new and empty, so inserting at the front still gives each
                     ' selected head its own index from 0 to n-1. Unselected heads get -1.
                     colResults.Insert(0, New ResultNet)

@@ -356,7 +356,7 @@ Partial Public Class uc12xConstant
         ' hdSelect can hold fewer than 12 channels. Example: with an upper bound of 5, only LEDs 0
         ' to 5 are updated.
         If CH > qst.OptionsParameters.hdSelect.Upperbound(1) Then Exit For
-        shpPower(CH).Checked = qst.OptionsParameters.hdSelect.Value(CH, 1)
+        shpPower(CH).Checked = qst.OptionsParameters.hdSelect.Value(CH, HDSEnum.HDEnab)
       Next
     Catch ex As Exception
       ExceptionHandler("Activate", ex, ErrModID)

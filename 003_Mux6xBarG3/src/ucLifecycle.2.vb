@@ -71,7 +71,7 @@ Partial Public Class ucLifecycle
             Me.Invoke(New MethodInvoker(AddressOf OwnerTest_HeadChanged))
             Exit Sub
         End If
-        _lblHeadNum_0.Text = qst.OptionsParameters.hdSelect.Value(qst.QuasiParameters.CurrentHead, 2)
+        _lblHeadNum_0.Text = qst.OptionsParameters.hdSelect.Value(qst.QuasiParameters.CurrentHead, HDSEnum.HDLabel)
         _lblHeadNum_1.Text = qst.SystemParameters.PartID
     End Sub
 

@@ -452,7 +452,7 @@ Partial Public Class ucLifecycle
             ' The head is shown only when it is inside row bounds 0..Upperbound(1) of hdSelect;
             ' otherwise the labels keep their old text.
             If hd >= 0 And hd <= ar.Upperbound(1) Then
-                Me._lblHeadNum_0.Text = qst.OptionsParameters.hdSelect.Value(hd, 2)
+                Me._lblHeadNum_0.Text = qst.OptionsParameters.hdSelect.Value(hd, HDSEnum.HDLabel)
                 Me._lblHeadNum_1.Text = qst.SystemParameters.PartID
             End If
             ar = Nothing

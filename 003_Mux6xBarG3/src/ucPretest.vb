@@ -133,7 +133,7 @@ Public Class ucPretest
         EnableTab(1)
 
         For i As Short = 0 To OwnerTest.HeadEnableArray.Count - 1
-            qst.OptionsParameters.hdSelect.Value(i, 1) = OwnerTest.HeadEnableArray(i).EnabByUser
+            qst.OptionsParameters.hdSelect.Value(i, HDSEnum.HDEnab) = OwnerTest.HeadEnableArray(i).EnabByUser
         Next
 
         qst.OptionsParameters.StoreParameters()

@@ -314,7 +314,7 @@ Partial Public Class ucPulsedBias
                 ' bound. LEDs beyond it keep their designer state (Checked).
                 If i > qst.OptionsParameters.hdSelect.Upperbound(1) Then Exit For
                 ' Column 1 of hdSelect holds the per-head enable flag shown by the LED.
-                shpPower(i).Checked = CBool(qst.OptionsParameters.hdSelect.Value(i, 1))
+                shpPower(i).Checked = CBool(qst.OptionsParameters.hdSelect.Value(i, HDSEnum.HDEnab))
             Next i
         Catch ex As Exception
             ExceptionHandler("Activate", ex, ErrModID)
