@@ -83,7 +83,7 @@ Partial Public Class uc12xConstant
     If Not readnotaux Then
       For Each t As ComboBox In Me.cmbAuxUnits
         If Me.OwnerTest.AuxMode(0) = cls2xBarG3.EAuxMode.VMode Then
-          t.SelectedIndex = 1
+          t.SelectedIndex = cls12xConstant.eBiasUnits.mV
           t.Enabled = False
         Else
           t.SelectedIndex = Me.OwnerTest.AuxUnit(Index)
@@ -94,7 +94,7 @@ Partial Public Class uc12xConstant
     Else
       For Each t As ComboBox In Me.cmbBiasUnits
         If Me.OwnerTest.ReadMode(0) = cls2xBarG3.EAuxMode.VMode Then
-          t.SelectedIndex = 1
+          t.SelectedIndex = cls12xConstant.eBiasUnits.mV
           t.Enabled = False
         Else
           t.SelectedIndex = Me.OwnerTest.StressBiasUnit(Index)

@@ -70,8 +70,7 @@ Partial Public Class uc12xConstant
             Me.Invoke(New MethodInvoker(AddressOf Ownertest_NewInfoAvailable))
         Else
             ' Only the first result set is shown.
-            Dim dt As System.Data.DataTable = OwnerTest.colResults(0).Results
-            grdStats.DataSource = dt
+            grdStats.DataSource = OwnerTest.colResults(0).Results
         End If
     End Sub
 

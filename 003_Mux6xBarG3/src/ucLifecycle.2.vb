@@ -48,9 +48,9 @@ Partial Public Class ucLifecycle
         tv.ResumeLayout()
     End Sub
 
-    Private Sub Ownertest_TimeSynch(ByVal Elapsed As Single, ByVal CurWaitTimems As Single, approxComplete As Date) Handles OwnerTest.TimerSynch
+    Private Sub Ownertest_TimeSynch(ByVal Elapsed As Single, ByVal CurWaitTimeS As Single, approxComplete As Date) Handles OwnerTest.TimerSynch
         If Me.InvokeRequired Then
-            Me.Invoke(New DTimeSynch(AddressOf Ownertest_TimeSynch), Elapsed, CurWaitTimems, approxComplete)
+            Me.Invoke(New DTimeSynch(AddressOf Ownertest_TimeSynch), Elapsed, CurWaitTimeS, approxComplete)
             Exit Sub
         End If
         ' A negative Elapsed means no new value, so the last stored elapsed time is kept.
@@ -58,8 +58,8 @@ Partial Public Class ucLifecycle
             LocalElapsedTime = Elapsed
         End If
         ' A negative wait time also leaves the stored value unchanged.
-        If CurWaitTimems >= 0 Then
-            currentwaittimeS = CurWaitTimems
+        If CurWaitTimeS >= 0 Then
+            currentwaittimeS = CurWaitTimeS
         End If
         ' Date.MinValue means no estimate was sent, so the previous completion time stays.
         If Not approxComplete = Date.MinValue Then ApproximateCompletion = approxComplete
@@ -170,13 +170,13 @@ Partial Public Class ucLifecycle
         ' The label shows the format expected in txtValue for each option: 3 takes from, to and
         ' increment, and 4 takes a semicolon-separated list.
         Select Case cmbOption.SelectedIndex
-            Case 1, 2
+            Case clsLifeCycle.LoopOptions.lRun, clsLifeCycle.LoopOptions.lUpdate
                 lblLoopValue.Text = "Value"
-            Case 0
+            Case clsLifeCycle.LoopOptions.lRepeat
                 lblLoopValue.Text = "Iterations"
-            Case 3
+            Case clsLifeCycle.LoopOptions.lSweep
                 lblLoopValue.Text = "From; To; Inc;"
-            Case 4
+            Case clsLifeCycle.LoopOptions.lDiscrete
                 lblLoopValue.Text = "A; B; C; D; ..."
 
         End Select
@@ -232,7 +232,7 @@ Partial Public Class ucLifecycle
 
     Private Sub cmdLeft_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdLeft.Click
 
-        Dim namnet As clsLifeCycle.NodeArE
+        Dim elParent As clsLifeCycle.NodeArE
         Dim srcID As String
         Try
 
@@ -266,8 +266,8 @@ Partial Public Class ucLifecycle
 
                 'update
                 If Not elSelf.ParentUID = "" Then
-                    namnet = OwnerTest.NodeAr.Find(Function(El As clsLifeCycle.NodeArE) (El.UniqueID = elSelf.ParentUID))
-                    elSelf.ParentUID = namnet.ParentUID
+                    elParent = OwnerTest.NodeAr.Find(Function(El As clsLifeCycle.NodeArE) (El.UniqueID = elSelf.ParentUID))
+                    elSelf.ParentUID = elParent.ParentUID
 
                 Else
                     elSelf.ParentUID = ""
@@ -314,7 +314,7 @@ Partial Public Class ucLifecycle
             'find pred not loop child
             Do Until destNode Is Nothing
                 Dim dest As String = destNode.Name
-                If OwnerTest.NodeAr.Find(Function(El As clsLifeCycle.NodeArE) (El.UniqueID = dest)).LoopOption <> 1 Then
+                If OwnerTest.NodeAr.Find(Function(El As clsLifeCycle.NodeArE) (El.UniqueID = dest)).LoopOption <> clsLifeCycle.LoopOptions.lRun Then
                     Dim newNode As TreeNode
                     ' A parent that already has children gets the node after its last child. A
                     ' parent with no children gets it as its first child.
@@ -354,13 +354,13 @@ Partial Public Class ucLifecycle
     Private Sub cmdUp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdUp.Click
 
         Try
-            Dim curel As List(Of clsLifeCycle.NodeArE) = OwnerTest.NodeAr
+            Dim lNodeAr As List(Of clsLifeCycle.NodeArE) = OwnerTest.NodeAr
             Dim srcID As String = tv.SelectedNode.Name
             Dim elSelf As clsLifeCycle.NodeArE = OwnerTest.NodeAr.Find(Function(El As clsLifeCycle.NodeArE) (El.UniqueID = srcID))
             If Not tv.SelectedNode.PrevNode Is Nothing Then
                 'move up
                 Dim destID As String = tv.SelectedNode.PrevNode.Name
-                Dim elnext As clsLifeCycle.NodeArE = curel.Find(Function(El As clsLifeCycle.NodeArE) (El.UniqueID = destID))
+                Dim elnext As clsLifeCycle.NodeArE = lNodeAr.Find(Function(El As clsLifeCycle.NodeArE) (El.UniqueID = destID))
 
                 Dim SrcSort As Short
                 SrcSort = elnext.SortIndex
@@ -384,7 +384,7 @@ Partial Public Class ucLifecycle
 
 
             End If
-            curel = Nothing
+            lNodeAr = Nothing
         Catch ex As Exception
             ExceptionHandler("cmdUp_Click", ex, ErrModID)
 

@@ -26,7 +26,6 @@ Partial Public Class ucLifecycle
             ' While UpdateAllGrids refills the combo lists, this flag is set, so control changes
             ' made during the refill do not write back into the selected row.
             If (tv.SelectedNode Is Nothing) Or (RefreshNodeInprogress) Then Exit Sub
-            Dim NodeVals As List(Of Mux6xBarG3.clsLifeCycle.NodeArE) = OwnerTest.NodeAr
             Dim CurKey As String = tv.SelectedNode.Name
             ' If no row has this key, lRow is Nothing and the next assignment throws into the
             ' handler below.
@@ -61,9 +60,9 @@ Partial Public Class ucLifecycle
             End If
             Dim desNodeInd As Short = Lookup(tv, nd.Name).Index
 
-            ' A Loop node with no test chosen gets image 5; every other node uses its loop option
+            ' A Run node with no test chosen gets image 5; every other node uses its loop option
             ' as the image index, so image order must match the option order.
-            If lRow.LoopOption = 1 And lRow.lTestID = "" Then
+            If lRow.LoopOption = clsLifeCycle.LoopOptions.lRun And lRow.lTestID = "" Then
                 NewNode = ParCollection.Insert(desNodeInd, "_" & CurKey,
                                                 OwnerTest.GenerateLabel(lRow), 5, 5)
             Else
@@ -87,15 +86,13 @@ Partial Public Class ucLifecycle
     End Sub
 
     Private Sub tv_NodeClick(ByVal eventSender As Object, ByVal eventArgs As TreeNodeMouseClickEventArgs) Handles tv.NodeMouseClick
-        Dim Node As TreeNode = eventArgs.Node
-
-        RefreshNodeControls(Node.Name)
+        RefreshNodeControls(eventArgs.Node.Name)
     End Sub
 
     Private Sub cmdRemove_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRemove.Click
         Try
 
-            Dim lNodeApp As List(Of clsLifeCycle.NodeArE) = OwnerTest.NodeAr
+            Dim lNodeAr As List(Of clsLifeCycle.NodeArE) = OwnerTest.NodeAr
             Dim nd As TreeNode
             nd = tv.SelectedNode
             If nd Is Nothing Then Exit Sub
@@ -106,24 +103,24 @@ Partial Public Class ucLifecycle
             ' Count is read on every pass because RemoveAt shrinks the list; i only advances when
             ' nothing was removed, so the shifted-down item is not skipped.
             Do While i <= OwnerTest.NodeAr.Count - 1
-                If lNodeApp(i).UniqueID = nd.Name Then
+                If lNodeAr(i).UniqueID = nd.Name Then
                     'Remove from internal arraylist
-                    lNodeApp.RemoveAt(i)
+                    lNodeAr.RemoveAt(i)
                 Else
                     ' Each direct child of the removed node is promoted to the removed node's
                     ' parent, in both NodeAr and the tree, so its subtree is kept rather than
                     ' orphaned.
-                    If lNodeApp(i).ParentUID = nd.Name Then
+                    If lNodeAr(i).ParentUID = nd.Name Then
                         'If the unique ID to be removed is referred to in any of the
                         'child nodes then change the reference so that it still
                         'resolves.
-                        AltUID = lNodeApp(i).UniqueID
+                        AltUID = lNodeAr(i).UniqueID
                         'Resolve the reference to the ParentUID
 
                         If nd.Parent Is Nothing Then
-                            lNodeApp(i).ParentUID = ""
+                            lNodeAr(i).ParentUID = ""
                         Else
-                            lNodeApp(i).ParentUID = nd.Parent.Name
+                            lNodeAr(i).ParentUID = nd.Parent.Name
                         End If
 
                         'Create a new node
@@ -159,7 +156,7 @@ Partial Public Class ucLifecycle
             UpdateSortIndex(tv.Nodes)
 
             Call RefreshNodeControls("")
-            lNodeApp = Nothing
+            lNodeAr = Nothing
         Catch ex As System.Exception
             ExceptionHandler("cmdRemove_Click", ex, ErrModID)
         End Try
@@ -213,7 +210,7 @@ Partial Public Class ucLifecycle
 
                 ' The new node is placed right after the selected node as its sibling, which
                 ' matches the ParentUID set above.
-                If lRow.LoopOption = 1 And lRow.lTestID = "" Then
+                If lRow.LoopOption = clsLifeCycle.LoopOptions.lRun And lRow.lTestID = "" Then
                     nd = NodeCollection.Insert(Lookup(tv, nd.Name).Index + 1, lRow.UniqueID, OwnerTest.GenerateLabel(lRow), 5, 5)
                 Else
                     nd = NodeCollection.Insert(Lookup(tv, nd.Name).Index + 1, lRow.UniqueID, OwnerTest.GenerateLabel(lRow), lRow.LoopOption, lRow.LoopOption)
@@ -227,7 +224,7 @@ Partial Public Class ucLifecycle
                 lRow.UniqueID = OwnerTest.NextKey
 
                 Dim NewNode As TreeNode
-                If lRow.LoopOption = 1 And lRow.lTestID = "" Then
+                If lRow.LoopOption = clsLifeCycle.LoopOptions.lRun And lRow.lTestID = "" Then
                     NewNode = tv.Nodes.Add(lRow.UniqueID, OwnerTest.GenerateLabel(lRow), 5, 5)
                 Else
                     NewNode = tv.Nodes.Add(lRow.UniqueID, OwnerTest.GenerateLabel(lRow), lRow.LoopOption, lRow.LoopOption)
@@ -304,8 +301,7 @@ Partial Public Class ucLifecycle
             dt1.Columns.Add("D")
             ' The leading empty row lets a grid cell hold no test.
             dt1.Rows.Add("", "")
-            Dim sh As Short = 0
-            FillTestItems(dt1, sh)
+            FillTestItems(dt1)
 
             colTest.ValueMember = "V"
             colTest.DisplayMember = "D"
@@ -395,7 +391,7 @@ Partial Public Class ucLifecycle
                 .PeData.SubsetByPoint = False
                 ' ProEssentials treats points holding these values as missing rather than plotting
                 ' them.
-                .PeData.NullDataValue = 1.0E+7
+                .PeData.NullDataValue = ChartNullY
                 .PeData.NullDataValueX = -1
                 .PeData.ScaleForXData = 0
                 .PeData.ScaleForYData = 0
@@ -422,9 +418,7 @@ Partial Public Class ucLifecycle
                 End While
 
                 'setting axes proportions
-                Dim fValToPlot As Short = ValToPlot - 1
-
-                For pp = 0 To fValToPlot
+                For pp = 0 To ValToPlot - 1
                     .PeGrid.MultiAxesSubsets(pp) = 1
                     ' Each plotted test gets an equal share of the height: with 3 tests, each axis
                     ' gets one third. With none, the loop does not run.
@@ -594,7 +588,6 @@ Partial Public Class ucLifecycle
 
         Try
             Dim ConnStrBuilder As New OleDbConnectionStringBuilder
-            Dim DataCMD As New OleDbCommand
             DataPTR = New OleDbConnection
             ConnStrBuilder.Provider = "Microsoft.ACE.OLEDB.12.0"
             ConnStrBuilder.DataSource = appDataPath & "\lifecycle_data.accdb"

@@ -113,9 +113,6 @@ Partial Public Class ucLifecycle
                 da.Fill(rs)
 
                 If curHead < OwnerTest.colResults.Count Then
-                    Dim myResultNet As ResultNet
-                    myResultNet = OwnerTest.colResults(curHead)
-
                     grdResults.DataSource = rs
                     PlotDataPoints(True)
                 End If
@@ -123,9 +120,9 @@ Partial Public Class ucLifecycle
                 ExceptionHandler("ChangedHead", ex, ErrModID)
                 Exit Sub
             Finally
-                ' The connection is closed after both success and error; a state of 0 means it is
-                ' already closed.
-                If DataPTR.State <> 0 Then DataPTR.Close()
+                ' The connection is closed after both success and error, unless it is already
+                ' closed.
+                If DataPTR.State <> ConnectionState.Closed Then DataPTR.Close()
             End Try
         End If
     End Sub

@@ -122,7 +122,6 @@ Partial Public Class ucLifecycle
         grdGrades.AutoGenerateColumns = False
         grdStats.AutoGenerateColumns = False
         grdResultParams.AutoGenerateColumns = False
-        grdGrades.AutoGenerateColumns = False
         tdbTests.AutoGenerateColumns = False
 
     End Sub

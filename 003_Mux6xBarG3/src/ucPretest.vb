@@ -250,14 +250,12 @@ Public Class ucPretest
                 Next
             End With
 
-            Dim tName As String
 
             With grfdata
                 .PeString.MainTitle = OwnerTest.TestID & "." & OwnerTest.UserName
                 ' Row j is taken as the same result for every head, so the subtitle uses the name
                 ' from head 0's table.
-                tName = OwnerTest.colResults(0).Results.Rows(j).Item(0)
-                .PeString.SubTitle = tName
+                .PeString.SubTitle = OwnerTest.colResults(0).Results.Rows(j).Item(0)
                 .PeData.SubsetByPoint = True
                 .PeData.ScaleForXData = 0
                 .PeData.ScaleForYData = 0
@@ -447,7 +445,6 @@ Public Class ucPretest
             tabCTRLTestParams.TabPages(0).Text = "[Setup]"
         End If
         grdPreStressFailOns.Enabled = tab1
-        grdPreStressFailOns.Enabled = tab1
 
         tabCTRLTestParams.TabPages(1).Enabled = tab2
         grdBar.Enabled = tab2
@@ -497,7 +494,7 @@ Public Class ucPretest
 
         If TypeOf e.Control Is dgvEditControl Then
             Dim res As String() = FillResultItems(Me.OwnerTest.FailOns(Me.grdPreStressFailOns.CurrentRow.Index).pTestkey)
-            Dim cb As ComboBox = DirectCast(DirectCast(e.Control, dgvEditControl), ComboBox)
+            Dim cb As ComboBox = DirectCast(e.Control, dgvEditControl)
             cb.Items.Clear()
             cb.Items.AddRange(res)
         End If

@@ -106,7 +106,7 @@ Partial Public Class ucPulsedBias
         For indx As Short = 0 To 11
             ' Read mode 1 forces every head to mV (index 1 of mA, mV, mW) and locks the unit
             ' boxes. Any other mode restores each head's stored unit.
-            If OwnerTest.ReadMode(0) = 1 Then
+            If OwnerTest.ReadMode(0) = cls2xBarG3.eAuxMode.aux_Voltage Then
 
 
                 'set mV
@@ -125,7 +125,7 @@ Partial Public Class ucPulsedBias
 
         ' While mode 1 forces mV, the forced selection is not stored, so ReadUnit keeps the unit
         ' chosen before.
-        If OwnerTest.ReadMode(0) <> 1 Then OwnerTest.ReadUnit(Index) = cmbBiasUnits(Index).SelectedIndex
+        If OwnerTest.ReadMode(0) <> cls2xBarG3.eAuxMode.aux_Voltage Then OwnerTest.ReadUnit(Index) = cmbBiasUnits(Index).SelectedIndex
 
 
     End Sub
