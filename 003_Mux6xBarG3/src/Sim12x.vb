@@ -32,7 +32,7 @@ Public Class Sim12x
     End Sub
     Public Overrides ReadOnly Property ContainsGraph() As Short
         Get
-            Return 0
+            Return GraphType.None
         End Get
     End Property
     Public Overrides ReadOnly Property ContainsResultPerCycle() As Boolean

@@ -1092,7 +1092,7 @@ Public Class cls12xConstant
 
     Public Overrides ReadOnly Property ContainsGraph() As Short
         Get
-            ContainsGraph = 0 'does not contain a graph
+            ContainsGraph = GraphType.None 'does not contain a graph
         End Get
     End Property
 

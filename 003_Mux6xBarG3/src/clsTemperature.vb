@@ -204,7 +204,7 @@ Public Class clsTemperature
     End Sub
     Public Overrides ReadOnly Property ContainsGraph() As Short
         Get
-            Return 0
+            Return GraphType.None
         End Get
     End Property
 

@@ -93,14 +93,14 @@ Namespace Quasi97
     ''' </summary>
     Public Class clsTempOption
         Private ReadOnly chamber As Q97Shared.iTempController
-        Private ReadOnly board As Object
+        Private ReadOnly controlOpt As Object
         Private ReadOnly notifiers As New List(Of Object)
         Private WithEvents watch As New Timer With {.Interval = 100, .Enabled = True}
         Private settled As Boolean
 
-        Public Sub New(chamber As Q97Shared.iTempController, board As Object)
+        Public Sub New(chamber As Q97Shared.iTempController, controlOpt As Object)
             Me.chamber = chamber
-            Me.board = board
+            Me.controlOpt = controlOpt
         End Sub
 
         Public Sub AddNotifier(ByRef notifier As Object)
@@ -119,14 +119,14 @@ Namespace Quasi97
         End Sub
 
         Public Sub ShowUserMenu()
-            board.ShowUserMenu()
+            controlOpt.ShowUserMenu()
         End Sub
         Public Sub ShowDiagnostics()
-            board.ShowDiagnostics()
+            controlOpt.ShowDiagnostics()
         End Sub
         Public Sub Terminate()
             watch.Stop()
-            board.Terminate()
+            controlOpt.Terminate()
         End Sub
     End Class
 End Namespace

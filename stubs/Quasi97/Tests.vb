@@ -340,7 +340,7 @@ Namespace Quasi97
         End Sub
 
         Public Overrides ReadOnly Property TestID As String = "Resistance"
-        Public Overrides ReadOnly Property ContainsGraph As Short = 0
+        Public Overrides ReadOnly Property ContainsGraph As Short = GraphType.None
         Public Overrides ReadOnly Property ContainsResultPerCycle As Boolean = False
         Public Overrides ReadOnly Property DualChannelCapable As Boolean = False
         Public Overrides ReadOnly Property FeatureVector As UInteger = 0
