@@ -1,4 +1,4 @@
-' Jobs M1 and M2: the host program's start (stubs/Quasi97, frmHost) loading 003 and 001 from beside it, on the
+' The host program's start (stubs/Quasi97, frmHost) loading 003 and 001 from beside it, on the
 ' simulated AuxIO boards of stubs/SerialPort.
 Imports System.Threading
 Imports Mux6xBarG3
@@ -19,7 +19,7 @@ Public Class HostTests
         TestSupport.CloseAll(IO.Path.GetDirectoryName(db))
     End Sub
 
-    <Test> Public Sub M1_StartSetsThePluginGlobalsAndPowersThePresentBoards()
+    <Test> Public Sub StartSetsThePluginGlobalsAndPowersThePresentBoards()
         modMain.BoardPresent = New Boolean(5) {}
         modMain.VividColors = New Color(7) {}
         Dim f = StartHost(db)
@@ -32,7 +32,7 @@ Public Class HostTests
         Assert.AreEqual(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Northwind Instruments Co\Quasi97", modMain.AppDataPath)
     End Sub
 
-    <Test> Public Sub M2_EachControlOpensForItsTestAndKeepsItsParametersInTheSettingsDatabase()
+    <Test> Public Sub EachControlOpensForItsTestAndKeepsItsParametersInTheSettingsDatabase()
         Dim temp As String = "12x_Temperature.1"
         Dim keys = {"12x_Constant.1", "12x_PulsingBias.1", "12x_Pretest.1", temp, "HGA Lifecycle.1"}
         Dim controls = {GetType(uc12xConstant), GetType(ucPulsedBias), GetType(ucPretest), GetType(ucTemperature), GetType(ucLifecycle)}

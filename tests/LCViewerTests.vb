@@ -3,7 +3,7 @@ Imports Mono.Data.Sqlite
 Imports LCViewer
 
 ''' <summary>
-''' 002_LCViewer's jobs L1-L4 through frmLifecycle, on a lifecycle data file written the way 003's
+''' 002_LCViewer's start, connect, plot and refresh through frmLifecycle, on a lifecycle data file written the way 003's
 ''' clsLifeCycle writes it: a Data_ table of HD, CYCLE, TimeStamp (s) and Text(20) results.
 ''' </summary>
 <TestFixture>
@@ -81,14 +81,14 @@ Public Class LCViewerTests
     End Function
 
     <Test>
-    Public Sub L1_StartListsTheTablesOfTheFile003Writes()
+    Public Sub StartListsTheTablesOfTheFile003Writes()
         Dim own As String = Start()
         Assert.AreEqual(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Northwind Instruments Co\Quasi97", own)
         CollectionAssert.AreEquivalent({"Data_Other", "Data_Tester"}, form.cmbDataSources.Items)
     End Sub
 
     <Test>
-    Public Sub L2_ConnectFillsResultsXValuesAndEachHeadOnce()
+    Public Sub ConnectFillsResultsXValuesAndEachHeadOnce()
         Connect()
         Dim cols() As String = {"TimeStamp (s)", Amp, Res}
         CollectionAssert.AreEqual(cols, form.grdResults.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value))
@@ -108,7 +108,7 @@ Public Class LCViewerTests
     End Sub
 
     <Test>
-    Public Sub L3_PlotDrawsTheTickedResultsOfTheLastCyclesOfTheHead()
+    Public Sub PlotDrawsTheTickedResultsOfTheLastCyclesOfTheHead()
         Sql("UPDATE [Data_Tester] SET [TimeStamp (s)] = NULL WHERE HD = 2 AND CYCLE = 4")
         Dim boxes As New BoxCloser
         Connect("3")
@@ -126,7 +126,7 @@ Public Class LCViewerTests
     End Sub
 
     <Test>
-    Public Sub L4_RefreshRereadsNewCycles()
+    Public Sub RefreshRereadsNewCycles()
         Connect()
         Tick(Res)
         Insert(0, 6, "1", "6")

@@ -1,4 +1,4 @@
-' Job M8: the lifecycle test (clsLifeCycle with ucLifecycle) in the host program (frmHost): the loop tree built
+' The lifecycle test (clsLifeCycle with ucLifecycle) in the host program (frmHost): the loop tree built
 ' with the control's buttons, the host's Run and Abort, a paused pretest step, the rows logged into lifecycle_data,
 ' then the rules they rest on: UpdateNodeParameter, CalculateETA's walk, TestOneResult's grading and the data table.
 Imports System.Reflection
@@ -80,7 +80,7 @@ Public Class LifecycleTests
         Return t.Rows.Cast(Of DataRow).Select(Function(r) r(name)).ToArray
     End Function
 
-    <Test> Public Sub M8_RunWalksTheTreeBuiltInTheControlAndLogsEachHeadEachCycle()
+    <Test> Public Sub RunWalksTheTreeBuiltInTheControlAndLogsEachHeadEachCycle()
         lc.TestsAr.AddRange({Rule("PartRef"), Rule("Elapsed time (ms)")})
         lc.StoreParameters()
         Dim uc = Control()
@@ -119,18 +119,18 @@ Public Class LifecycleTests
     End Sub
 
     <Test> Public Sub HostsAbortStopsTheRunAndPutsBackHeadsAndParameters()
-        lc.NodeAr.AddRange({Node("~1", "", 0, 0, value:="3"), Node("~2", "~1", 0, clsLifeCycle.LoopOptions.lUpdate, "12xSim", "RND Seed", "4"),
+        lc.NodeAr.AddRange({Node("~1", "", 0, clsLifeCycle.LoopOptions.lRepeat, value:="3"), Node("~2", "~1", 0, clsLifeCycle.LoopOptions.lUpdate, "12xSim", "RND Seed", "4"),
                             Node("~3", "~1", 1, clsLifeCycle.LoopOptions.lRun), Node("~4", "~1", 2, clsLifeCycle.LoopOptions.lUpdate, "Resistance", enabled:=False)})
         ' every head fails PartRef's Min
         lc.TestsAr.Add(Rule("PartRef", True, 2, 5))
         lc.StoreParameters()
         Control()
         AddHandler lc.NodeUpdated, Sub(uid, label, active) If uid = "~3" And active = TriState.False Then host.cmdAbort.PerformClick()
-        host.Host.OptionsParameters.hdSelect.Value(5, 1) = False
+        host.Host.OptionsParameters.hdSelect.Value(5, modMain.HDSEnum.HDEnab) = False
         RunToEnd()
         Assert.That(Column(Data("SELECT CYCLE FROM Data_1"), "CYCLE").Distinct, [Is].EqualTo({0}))
         Assert.That(sim.RNDSeed, [Is].EqualTo(1))
-        Assert.That(Enumerable.Range(0, 12).Where(Function(h) Not host.Host.OptionsParameters.hdSelect.Value(h, 1)), [Is].EqualTo({5}))
+        Assert.That(Enumerable.Range(0, 12).Where(Function(h) Not host.Host.OptionsParameters.hdSelect.Value(h, modMain.HDSEnum.HDEnab)), [Is].EqualTo({5}))
         ' the failing heads are logged with their grades
         Assert.That(host.Host.QuasiParameters.Logged.Select(Function(r) r.Grades.Count), [Is].EqualTo(Enumerable.Repeat(1, 11)))
         Assert.That(boxes.Texts, [Is].Empty)
@@ -144,13 +144,13 @@ Public Class LifecycleTests
         pre.PauseOption = True
         pre.StoreParameters()
         ' Repeat 2 { pretest, TEST }, logging the resistance
-        lc.NodeAr.AddRange({Node("~1", "", 0, 0, value:="2"), Node("~2", "~1", 0, clsLifeCycle.LoopOptions.lRun, "12x_Pretest"),
+        lc.NodeAr.AddRange({Node("~1", "", 0, clsLifeCycle.LoopOptions.lRepeat, value:="2"), Node("~2", "~1", 0, clsLifeCycle.LoopOptions.lRun, "12x_Pretest"),
                             Node("~3", "~1", 1, clsLifeCycle.LoopOptions.lRun)})
         lc.TestsAr.Add(New Application.TestsArE With {.TestKey = "Resistance.1", .Result = "Resistance", .Plot = True})
         lc.StoreParameters()
         Dim uc = Control()
         ' the heads run in reverse display order
-        For h = 0 To 11 : host.Host.OptionsParameters.hdSelect.Value(h, 3) = 11 - h : Next
+        For h = 0 To 11 : host.Host.OptionsParameters.hdSelect.Value(h, modMain.HDSEnum.HDDispOrder) = 11 - h : Next
         ' at each pause, once the grades show: the tabs open, then Continue on the control in front, which takes the passing heads
         Dim pauses As New List(Of String)
         AddHandler pre.NewInfoAvailable, Sub() After(50, Sub()
@@ -166,8 +166,8 @@ Public Class LifecycleTests
     End Sub
 
     <Test> Public Sub RemovePromotesTheChildrenInPlaceAndRenumbersTheSiblings()
-        lc.NodeAr.AddRange({Node("~1", "", 0, 0, value:="2"), Node("~2", "~1", 0, 0, value:="2"), Node("~3", "~2", 0, 1),
-                            Node("~4", "~2", 1, 1), Node("~5", "~1", 1, 1)})
+        lc.NodeAr.AddRange({Node("~1", "", 0, clsLifeCycle.LoopOptions.lRepeat, value:="2"), Node("~2", "~1", 0, clsLifeCycle.LoopOptions.lRepeat, value:="2"), Node("~3", "~2", 0, clsLifeCycle.LoopOptions.lRun),
+                            Node("~4", "~2", 1, clsLifeCycle.LoopOptions.lRun), Node("~5", "~1", 1, clsLifeCycle.LoopOptions.lRun)})
         lc.StoreParameters()
         Dim uc = Control()
         uc.tv.SelectedNode = uc.tv.Nodes.Find("~2", True)(0)
@@ -178,7 +178,7 @@ Public Class LifecycleTests
     End Sub
 
     <Test> Public Sub AHostTestRenamedOrRemovedRetargetsOrRemovesOnlyItsOwnNodes()
-        lc.NodeAr.AddRange({Node("~1", "", 0, 0, value:="2"), Node("~2", "~1", 0, 1, "12x_Constant"), Node("~3", "~1", 1, 1), Node("~4", "~1", 2, 1, "12xSim")})
+        lc.NodeAr.AddRange({Node("~1", "", 0, clsLifeCycle.LoopOptions.lRepeat, value:="2"), Node("~2", "~1", 0, clsLifeCycle.LoopOptions.lRun, "12x_Constant"), Node("~3", "~1", 1, clsLifeCycle.LoopOptions.lRun), Node("~4", "~1", 2, clsLifeCycle.LoopOptions.lRun, "12xSim")})
         lc.QuasiTestsUpdated("12x_Constant.1", "12xSim.1")
         Assert.That(lc.NodeAr.Select(Function(n) n.lTestID), [Is].EqualTo({"", "12xSim", "", "12xSim"}))
         lc.QuasiTestsUpdated("12xSim.1", "")
@@ -186,7 +186,7 @@ Public Class LifecycleTests
     End Sub
 
     <Test> Public Sub UpdateNodeParameterSetsByLabelOrPropertyAndAbortsOnAMissingOne()
-        lc.NodeAr.AddRange({Node("~1", "", 0, 2, "12xSim", "RND Seed"), Node("~2", "", 1, 2, "", "CoolDownTime"), Node("~3", "", 2, 2, "12xSim", "Nope")})
+        lc.NodeAr.AddRange({Node("~1", "", 0, clsLifeCycle.LoopOptions.lUpdate, "12xSim", "RND Seed"), Node("~2", "", 1, clsLifeCycle.LoopOptions.lUpdate, "", "CoolDownTime"), Node("~3", "", 2, clsLifeCycle.LoopOptions.lUpdate, "12xSim", "Nope")})
         Assert.That(lc.UpdateNodeParameter(0, "4"), [Is].EqualTo("4"))
         Assert.That(sim.RNDSeed, [Is].EqualTo(4))
         lc.UpdateNodeParameter(1, "2.5")
@@ -200,8 +200,8 @@ Public Class LifecycleTests
         Dim constant As cls12xConstant = host.Host.QuasiParameters.TestListLegacy("12x_Constant.1").TestPtr
         constant.StressTime = 2
         lc.CoolDownTime = 0.25
-        lc.NodeAr.AddRange({Node("~5", "", 1, 1), Node("~2", "~1", 0, 1, "12x_Constant"), Node("~4", "~3", 0, 1),
-                            Node("~1", "", 0, 0, value:="3"), Node("~3", "~1", 1, 3, "", "CoolDownTime", "0;1;0.5"), Node("~6", "~1", 2, 1, enabled:=False)})
+        lc.NodeAr.AddRange({Node("~5", "", 1, clsLifeCycle.LoopOptions.lRun), Node("~2", "~1", 0, clsLifeCycle.LoopOptions.lRun, "12x_Constant"), Node("~4", "~3", 0, clsLifeCycle.LoopOptions.lRun),
+                            Node("~1", "", 0, clsLifeCycle.LoopOptions.lRepeat, value:="3"), Node("~3", "~1", 1, clsLifeCycle.LoopOptions.lSweep, "", "CoolDownTime", "0;1;0.5"), Node("~6", "~1", 2, clsLifeCycle.LoopOptions.lRun, enabled:=False)})
         Dim stress As Single, tests As Integer
         lc.CalculateETA(stress, tests)
         Assert.That(stress, [Is].EqualTo(6))

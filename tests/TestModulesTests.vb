@@ -1,4 +1,4 @@
-' Jobs M3-M7, M9 and M10: 003's test modules in the host program (frmHost: it loads 003 and 001, registers the tests
+' 003's test modules in the host program (frmHost: it loads 003 and 001, registers the tests
 ' with its settings database and opens a test's control when the test is chosen), driven through their controls, the
 ' host's Run and the simulated AuxIO boards, then the rules and error paths they rest on.
 Imports System.Reflection
@@ -64,7 +64,7 @@ Public Class TestModulesTests
     Private Shared Function Stat(t As DataTable, name As String) As String
         Return CStr(t.Rows.Find(name)(1))
     End Function
-    <Test> Public Sub M3_ConstantStressProgramsTheBoardsAndTheHostsRunReportsIt()
+    <Test> Public Sub ConstantStressProgramsTheBoardsAndTheHostsRunReportsIt()
         Dim t As cls12xConstant = Test("12x_Constant.1"), uc As uc12xConstant = Choose("12x_Constant.1")
         uc.cmbBiasMode.SelectedIndex = 2
         Enter(uc.txtReadBiasMax, "10")
@@ -93,7 +93,7 @@ Public Class TestModulesTests
         Assert.That(CSng(Stat(Grid(uc), "Duration (s)")), [Is].GreaterThan(0))
         Assert.That(Stat(Grid(uc), "Write Current (mA)"), [Is].EqualTo("40"))
         Assert.That(Stat(Grid(uc), "Resistance (Ohm)"), [Is].EqualTo("47.50"))
-        host.OptionsParameters.hdSelect.Value(5, 1) = False
+        host.OptionsParameters.hdSelect.Value(5, modMain.HDSEnum.HDEnab) = False
         uc.Activate.Invoke()
         Assert.That(uc._shpPower_5.Checked Or Not uc._shpPower_4.Checked, [Is].False)
         ' the lifecycle runs the whole stress: the elapsed time counts up to the stress time
@@ -103,7 +103,7 @@ Public Class TestModulesTests
         Assert.That(boxes.Texts, [Is].Empty)
     End Sub
 
-    <Test> Public Sub M4_PulsedBiasPulsesTheBoardsAndTheHostsRunReportsIt()
+    <Test> Public Sub PulsedBiasPulsesTheBoardsAndTheHostsRunReportsIt()
         Dim t As cls12xPulsed = Test("12x_PulsingBias.1"), uc As ucPulsedBias = Choose("12x_PulsingBias.1")
         Assert.That(uc.cmbBiasMode.Items.Cast(Of Object).Select(Function(m) uc.cmbBiasMode.GetItemText(m)), [Is].EqualTo({"5000mV", "20mA", "5mA", "2mA"}))
         Enter(uc.txtOnTime, "6") : Enter(uc.txtOffTime, "6") : Enter(uc.txtCycles, "1000")
@@ -128,7 +128,7 @@ Public Class TestModulesTests
         Assert.That(boxes.Texts, [Is].Empty)
     End Sub
 
-    <Test> Public Sub M5_PretestRunsTheHostsBasicTestOverTheHeadsGradesAndSelectsThePassingOnes()
+    <Test> Public Sub PretestRunsTheHostsBasicTestOverTheHeadsGradesAndSelectsThePassingOnes()
         ' the setup includes the host's resistance test (40 + 2.5 x head Ohm) and fails a head outside 45..60 Ohm
         Sql("INSERT INTO HGA_Prelifestress_Tests VALUES (1, 0, 'Resistance', 1, 1, 0)")
         Sql("INSERT INTO HGA_Prelifestress_Failons VALUES (1, 0, 'Resistance', 1, 'Resistance', 0, 1, 45, 60)")
@@ -150,7 +150,7 @@ Public Class TestModulesTests
         Assert.That(p.HeadEnableArray.All(Function(h) h.EnabByUser))
         uc.cmdApplyFailOn.PerformClick()
         uc.cmdContinue.PerformClick()
-        Assert.That(Enumerable.Range(0, 12).Where(Function(h) host.OptionsParameters.hdSelect.Value(h, 1)), [Is].EqualTo(passing))
+        Assert.That(Enumerable.Range(0, 12).Where(Function(h) host.OptionsParameters.hdSelect.Value(h, modMain.HDSEnum.HDEnab)), [Is].EqualTo(passing))
 
         CType(uc.Controls.Find("btnClearResults", True)(0), Button).PerformClick()
         Assert.That(p.colResults, [Is].Empty)
@@ -167,7 +167,7 @@ Public Class TestModulesTests
         Assert.That(host.CurTestParameters, [Is].SameAs(Test("12x_Constant.1")))
     End Sub
 
-    <Test> Public Sub M6_TemperatureRunEndsWhenTheChamberSettlesCheckReadsHeaterOffAndTheOptionsMenu()
+    <Test> Public Sub TemperatureRunEndsWhenTheChamberSettlesCheckReadsHeaterOffAndTheOptionsMenu()
         Dim t As clsTemperature = Test("12x_Temperature.1"), uc As ucTemperature = Choose("12x_Temperature.1")
         chamber.Tau = 0.3
         ' from the ambient (35) the chamber is within its band of 60 after about 1.2 s
@@ -195,7 +195,7 @@ Public Class TestModulesTests
         Assert.That(boxes.Texts, [Is].Empty)
     End Sub
 
-    <Test> Public Sub M7_Sim12xGivesARandomCountFromItsStressAndARandomPartRefFromItsRun()
+    <Test> Public Sub Sim12xGivesARandomCountFromItsStressAndARandomPartRefFromItsRun()
         Dim s As Sim12x = Test("12xSim.1")
         s.RunStress()
         Dim rows = s.colResults(0).Results.Rows
@@ -207,7 +207,7 @@ Public Class TestModulesTests
         Assert.That(CInt(rows(1)(1)), [Is].EqualTo(n))
     End Sub
 
-    <Test> Public Sub M9_EachTestListsRemovesAndSwitchesItsSetupRecords()
+    <Test> Public Sub EachTestListsRemovesAndSwitchesItsSetupRecords()
         Dim other = IO.Path.Combine(dir, "other.db")
         IO.File.Copy(db, other)
         Sql("DELETE FROM [6xMuxG3_Common]; DELETE FROM HGA_Lifecycle_Temperature", other) ' the rows that restoring at the host's start made
@@ -226,7 +226,7 @@ Public Class TestModulesTests
         Assert.That(boxes.Texts, [Is].Empty)
     End Sub
 
-    <Test> Public Sub M10_TheTemperatureOptionsSettledNoticesBecomeSettlingChanged()
+    <Test> Public Sub TheTemperatureOptionsSettledNoticesBecomeSettlingChanged()
         Dim mx As New clsMessageExchange, states As New List(Of Boolean)
         AddHandler mx.SettlingChanged, Sub(s) states.Add(s)
         modMain.TempHOption.GetHandle.AddNotifier(mx)
@@ -327,7 +327,7 @@ Public Class TestModulesTests
         ' a run over heads 0 and 9 only: head 9 shows its own resistance
         Sql("INSERT INTO HGA_Prelifestress_Tests VALUES (1, 0, 'Resistance', 1, 1, 0)")
         For h = 1 To 11
-            host.OptionsParameters.hdSelect.Value(h, 1) = (h = 9)
+            host.OptionsParameters.hdSelect.Value(h, modMain.HDSEnum.HDEnab) = (h = 9)
         Next
         Dim uc As ucPretest = Choose("12x_Pretest.1")
         win.cmdRun.PerformClick()
